@@ -1,0 +1,234 @@
+Imports CandleChart.JapaneseCandleChart.Sample
+Imports Microsoft.VisualBasic
+
+Partial Public Class FormScreen
+    Inherits System.Windows.Forms.Form
+
+    Private Sub FormScreen_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        ' Saves the position, size and full-screen flag so FormScreen_Load can restore them next
+        ' time.
+        Call C_WindowStatusWrite(Me.WindowState, Me.Left, Me.Top, Me.Size, ToolStripMenuItemAll.Checked)
+    End Sub
+    Private Sub FormScreen_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+
+        Dim frmWait As New FormWait
+        Dim typWindowSatus As TypeC_WindowStatusRead
+        typWindowSatus = C_WindowStatusRead()
+        Me.WindowState = typWindowSatus.FormWindowState
+        Me.Left = typWindowSatus.FormPointX
+        Me.Top = typWindowSatus.FormPointY
+        Me.Size = typWindowSatus.FormSize
+        ' Full screen overrides the saved window state and hides the control box and title.
+        If typWindowSatus.AllScreen = True Then
+            Me.ControlBox = False
+            Me.WindowState = FormWindowState.Maximized
+            Me.Text = ""
+            ToolStripMenuItemAll.Checked = True
+        End If
+
+        ' The first TimerDataGet_Tick call below replaces this whole structure.
+        mtypScreenDataGet.booStatus = False
+        mlngDetailsIndex = 0
+        mlngNewsIndex = 0
+        mbooShowFlag = True
+        mbooShowFlag2 = True
+        mlngScroolIndex1 = 0
+        mlngNewsScroolIndex = 0
+        mFinanceURL(0) = ""
+        mFinanceURL(1) = ""
+        mFinanceURL(2) = ""
+        mFinanceURL(3) = ""
+        mFinanceURL(4) = ""
+
+        frmWait.Show()
+        ScreenInformationUpdateStart()
+        mtypScreenSettingGet = C_ScreenSettingGet()
+        ' Without settings the screen cannot be laid out, so the form closes.
+        If mtypScreenSettingGet.booStatus = True Then
+            '次工程へ
+        Else
+            Me.Close()
+            Exit Sub
+        End If
+
+        ' Loads the data once now, so the first timer interval does not pass with an empty screen.
+        TimerDataGet_Tick(sender, e)
+        ' Timer1_Tick reads .Count of this list, so scrolling starts only if the first load
+        ' produced one.
+        If IsNothing(mtypScreenDataGet.strFinanceName) = True Then
+            Timer1.Enabled = False
+        Else
+            Timer1.Enabled = True
+        End If
+        TimerDataGet.Enabled = True
+
+        Me.PanelTorihikiNe.Visible = mtypScreenSettingGet.booTorihikiNe
+        Me.PanelZenHi.Visible = mtypScreenSettingGet.booZenHi
+        Me.PanelZenOwari.Visible = mtypScreenSettingGet.booZenOwari
+        Me.PanelDekidaka.Visible = mtypScreenSettingGet.booDekidaka
+        Me.PanelJikaSougaku.Visible = mtypScreenSettingGet.booJikaSougaku
+        Me.PanelHajimeNe.Visible = mtypScreenSettingGet.booHajimeNe
+        Me.PanelTakaNe.Visible = mtypScreenSettingGet.booTakaNe
+        Me.PanelYasuNe.Visible = mtypScreenSettingGet.booYasuNe
+        Me.PanelUriKehai.Visible = mtypScreenSettingGet.booUriKehai
+        Me.PanelKaiKehai.Visible = mtypScreenSettingGet.booKaiKehai
+        Me.PanelHakkzumi.Visible = mtypScreenSettingGet.booHakkzumi
+        Me.PanelHaitouR.Visible = mtypScreenSettingGet.booHaitouR
+        Me.PanelOneKabuHaito.Visible = mtypScreenSettingGet.booOneKabuHaito
+        Me.PanelKabukaSyuekiR.Visible = mtypScreenSettingGet.booKabukaSyuekiR
+        Me.PanelOneKabuRieki.Visible = mtypScreenSettingGet.booOneKabuRieki
+        Me.PanelJyunSisanBaiR.Visible = mtypScreenSettingGet.booJyunSisanBaiR
+        Me.PanelOneKabuKabunusi.Visible = mtypScreenSettingGet.booOneKabuKabunusi
+        Me.PanelKabunusiSihonHiR.Visible = mtypScreenSettingGet.booKabunusiSihonHiR
+        Me.PanelKabunusiShihonRiekiR.Visible = mtypScreenSettingGet.booKabunusiShihonRiekiR
+        Me.PanelSouSisanRiekiR.Visible = mtypScreenSettingGet.booSouSisanRiekiR
+        Me.PanelTyouseiOneKabueki.Visible = mtypScreenSettingGet.booTyouseiOneKabueki
+        Me.PanelKessan.Visible = mtypScreenSettingGet.booKessan
+        Me.PanelTangenKabu.Visible = mtypScreenSettingGet.booTangenKabu
+
+        frmWait.Close()
+        frmWait = Nothing
+        ' Fills the detail panels straight away instead of waiting for the first interval.
+        TimerDetailsSet_Tick(sender, e)
+
+        ' lngSpeed1 is in seconds. For example, 5 gives 5000 ms. A Windows Forms timer interval
+        ' must be at least 1.
+        TimerDetailsSet.Interval = mtypScreenSettingGet.lngSpeed1 * 1000
+        TimerDetailsSet.Enabled = True
+
+        ScreenInformationUpdateEnd()
+    End Sub
+    ''' <summary>
+    ''' Runs the ticker and news scroll. Five labels form a ring: 1 follows 5, 2 follows 1, and so
+    ''' on. A label is refilled with the next quote only after it has fully left the left edge.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Dim objBasicService As New FinanceFrameworkNet.BasicService
+        ' Reloads can shrink the lists, so an index past the end wraps to 0 before it is used.
+        If mlngScroolIndex1 > mtypScreenDataGet.strFinanceName.Count - 1 Then mlngScroolIndex1 = 0
+        If mlngNewsScroolIndex > mtypScreenDataGet.strListNewsText.Count - 1 Then mlngNewsScroolIndex = 0
+
+        ' After the wrap above, the index is always in range here, so label 1 always gets a real
+        ' entry.
+        If mtypScreenDataGet.strFinanceName.Count >= 1 Then
+            If Label1Scroll1.Left < (0 - Label1Scroll1.Width) Then
+                Label1Scroll1 = mFncScrollLabelSet(Label1Scroll1)
+                ' This uses the same index as the text just set, so mFinanceURL(n) always matches
+                ' the quote shown on label n.
+                mFinanceURL(0) = objBasicService.LinkBasicURL(mtypScreenDataGet.strFinanceCode1(mlngScroolIndex1), "t")
+                mlngScroolIndex1 += 1
+                ' The label goes 50 pixels after the right end of the label ahead of it in the
+                ' ring. For example, if label 5 has Left 800 and Width 200, label 1 goes to 1050.
+                Label1Scroll1.Left = Label1Scroll5.Left + Label1Scroll5.Width + 50
+            End If
+        End If
+
+        ' Once the list runs out, labels 2 to 5 stay where they are until a later tick has wrapped
+        ' the index.
+        If mlngScroolIndex1 < mtypScreenDataGet.strFinanceName.Count Then
+            If Label1Scroll2.Left < (0 - Label1Scroll2.Width) Then
+                Label1Scroll2 = mFncScrollLabelSet(Label1Scroll2)
+                mFinanceURL(1) = objBasicService.LinkBasicURL(mtypScreenDataGet.strFinanceCode1(mlngScroolIndex1), "t")
+                mlngScroolIndex1 += 1
+                Label1Scroll2.Left = Label1Scroll1.Left + Label1Scroll1.Width + 50
+            End If
+        End If
+
+        If mlngScroolIndex1 < mtypScreenDataGet.strFinanceName.Count Then
+            If Label1Scroll3.Left < (0 - Label1Scroll3.Width) Then
+                Label1Scroll3 = mFncScrollLabelSet(Label1Scroll3)
+                mFinanceURL(2) = objBasicService.LinkBasicURL(mtypScreenDataGet.strFinanceCode1(mlngScroolIndex1), "t")
+                mlngScroolIndex1 += 1
+                Label1Scroll3.Left = Label1Scroll2.Left + Label1Scroll2.Width + 50
+            End If
+        End If
+
+        If mlngScroolIndex1 < mtypScreenDataGet.strFinanceName.Count Then
+            If Label1Scroll4.Left < (0 - Label1Scroll4.Width) Then
+                Label1Scroll4 = mFncScrollLabelSet(Label1Scroll4)
+                mFinanceURL(3) = objBasicService.LinkBasicURL(mtypScreenDataGet.strFinanceCode1(mlngScroolIndex1), "t")
+                mlngScroolIndex1 += 1
+                Label1Scroll4.Left = Label1Scroll3.Left + Label1Scroll3.Width + 50
+            End If
+        End If
+
+        If mlngScroolIndex1 < mtypScreenDataGet.strFinanceName.Count Then
+            If Label1Scroll5.Left < (0 - Label1Scroll5.Width) Then
+                Label1Scroll5 = mFncScrollLabelSet(Label1Scroll5)
+                mFinanceURL(4) = objBasicService.LinkBasicURL(mtypScreenDataGet.strFinanceCode1(mlngScroolIndex1), "t")
+                mlngScroolIndex1 += 1
+                Label1Scroll5.Left = Label1Scroll4.Left + Label1Scroll4.Width + 50
+            End If
+        End If
+
+        If mtypScreenDataGet.strListNewsText.Count <> 0 Then
+            If LabelNewsText.Left < (0 - LabelNewsText.Width) Then
+                LabelNewsText.Text = mtypScreenDataGet.strListNewsText(mlngNewsScroolIndex)
+                mlngNewsScroolIndex += 1
+                ' Each headline starts again at the form's right edge.
+                LabelNewsText.Left = Me.Width
+            End If
+        End If
+
+        Label1Scroll1.Left = Label1Scroll1.Left - mtypScreenSettingGet.lngSpeed2
+        Label1Scroll2.Left = Label1Scroll2.Left - mtypScreenSettingGet.lngSpeed2
+        Label1Scroll3.Left = Label1Scroll3.Left - mtypScreenSettingGet.lngSpeed2
+        Label1Scroll4.Left = Label1Scroll4.Left - mtypScreenSettingGet.lngSpeed2
+        Label1Scroll5.Left = Label1Scroll5.Left - mtypScreenSettingGet.lngSpeed2
+
+        ' News moves 3 pixels per tick faster than the ticker. With lngSpeed2 = 2, that is 5
+        ' pixels.
+        LabelNewsText.Left = LabelNewsText.Left - (mtypScreenSettingGet.lngSpeed2 + 3)
+
+        ' The clock is refreshed on every scroll tick, not on its own timer.
+        LabDate.Text = Format(Today, "M月 d日")
+        LabTime.Text = Format(Now, "H:mm")
+    End Sub
+    ''' <summary>
+    ''' Label is a reference type, so this changes the label passed in and returns that same label.
+    ''' </summary>
+    Private Function mFncScrollLabelSet(ByVal argLabel As Label) As Label
+        Dim FncLabel As New Label
+        FncLabel = argLabel
+
+        ' If the index is past the end, the label is blanked and shown in gray, with no quote.
+        If mlngScroolIndex1 >= mtypScreenDataGet.strFinanceName.Count Then
+            FncLabel.Text = ""
+            FncLabel.ForeColor = Color.Gray
+            Return FncLabel
+        End If
+
+        FncLabel.Text = mtypScreenDataGet.strFinanceName(mlngScroolIndex1) & " " & mtypScreenDataGet.strTorihikiNe(mlngScroolIndex1)
+        ' "---" and "unch" both mean no change. A sign value not listed here leaves only the name
+        ' and price, and the label keeps its previous color.
+        Select Case mtypScreenDataGet.strZenFugou(mlngScroolIndex1)
+            Case "---"
+                FncLabel.Text = FncLabel.Text & " " & "unch"
+                FncLabel.ForeColor = Color.Gray
+            Case "+"
+                FncLabel.Text = FncLabel.Text & " ▲" & mtypScreenDataGet.strZenHiNe(mlngScroolIndex1)
+                FncLabel.ForeColor = Color.Lime
+            Case "-"
+                FncLabel.Text = FncLabel.Text & " ▼" & mtypScreenDataGet.strZenHiNe(mlngScroolIndex1)
+                FncLabel.ForeColor = Color.Red
+            Case "unch"
+                FncLabel.Text = FncLabel.Text & " " & "unch"
+                FncLabel.ForeColor = Color.Gray
+        End Select
+
+        Return FncLabel
+
+    End Function
+    Private Sub TimerDataGet_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerDataGet.Tick
+        ScreenInformationUpdateStart()
+        ' Every timer reads this field, so the value set here is what the screen shows next.
+        mtypScreenDataGet = C_ScreenDataGet()
+        If mtypScreenDataGet.booStatus = True Then
+            '次工程へ
+        Else
+            Exit Sub
+        End If
+        ScreenInformationUpdateEnd()
+    End Sub
+
+End Class
