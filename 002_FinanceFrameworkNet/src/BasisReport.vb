@@ -610,13 +610,13 @@ Public Class BasisReport
             ' The deadline is in Timer seconds. With TimeOut 0 and Timer at 3600.5, the loop runs
             ' until 3610.5.
             If msinTimeOut = 0 Then
-                dblTimeOut = Timer + 10
+                dblTimeOut = DateAndTime.Timer + 10
             Else
-                dblTimeOut = Timer + msinTimeOut
+                dblTimeOut = DateAndTime.Timer + msinTimeOut
             End If
             ' The condition is checked before the first poll. After that, readyState is checked
             ' about every 100 ms until "complete" or the deadline.
-            Do While dblTimeOut >= Timer
+            Do While dblTimeOut >= DateAndTime.Timer
                 ' Pumps pending window messages, so other event handlers, including one that calls
                 ' ReportGet again, can run during this call.
                 Application.DoEvents()

@@ -59,4 +59,14 @@ Module InternalModule
         Return True
     End Function
 
+    'Long の開始位置を受ける InStr (Strings.InStr へ渡す)
+    Public Function InStr(ByVal Start As Long, ByVal String1 As String, ByVal String2 As String) As Integer
+        Return Strings.InStr(CInt(Start), String1, String2)
+    End Function
+
+    'このモジュールの InStr が隠す二引数の形
+    Public Function InStr(ByVal String1 As String, ByVal String2 As String) As Integer
+        Return Strings.InStr(String1, String2)
+    End Function
+
 End Module

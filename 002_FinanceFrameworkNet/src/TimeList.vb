@@ -179,7 +179,7 @@ Public Class TimeList
 
         Dim objMyHTMLDocument As IHTMLDocument2
         Dim objMyHTMLDocument4 As IHTMLDocument4
-        Dim objHTMLDocument As IHTMLDocument2 = New HTMLDocument
+        Dim objHTMLDocument As IHTMLDocument2 = New mshtml.HTMLDocument
 
         Dim lngCounter As Long
         Dim lngCounter2 As Long
@@ -214,14 +214,14 @@ Public Class TimeList
         Try
             objMyHTMLDocument = objMyHTMLDocument4.createDocumentFromUrl(gstrFncTimeURL(mstrCode, mdatFromDate, mdatToDate, mstrUnit, 0), CStr(Nothing))
             If mdblTimeOut = 0 Then
-                dblPageTimeOut = Timer + 10
+                dblPageTimeOut = DateAndTime.Timer + 10
             Else
-                dblPageTimeOut = Timer + mdblTimeOut
+                dblPageTimeOut = DateAndTime.Timer + mdblTimeOut
             End If
 
             ' DoEvents lets MSHTML progress on this thread while polling every 100 ms. On timeout
             ' the lists keep their previous contents.
-            Do While dblPageTimeOut >= Timer
+            Do While dblPageTimeOut >= DateAndTime.Timer
                 Application.DoEvents()
                 If objMyHTMLDocument.readyState = "complete" Then
                     booPageFlg = True
@@ -279,11 +279,11 @@ Public Class TimeList
                     objMyHTMLDocument = objMyHTMLDocument4.createDocumentFromUrl(gstrFncTimeURL(mstrCode, mdatFromDate, mdatToDate, mstrUnit, Fix(lngCounter / 50) * 50), CStr(Nothing))
                     booPageFlg = False
                     If mdblTimeOut = 0 Then
-                        dblPageTimeOut = Timer + 10
+                        dblPageTimeOut = DateAndTime.Timer + 10
                     Else
-                        dblPageTimeOut = Timer + mdblTimeOut
+                        dblPageTimeOut = DateAndTime.Timer + mdblTimeOut
                     End If
-                    Do While dblPageTimeOut >= Timer
+                    Do While dblPageTimeOut >= DateAndTime.Timer
                         Application.DoEvents()
                         If objMyHTMLDocument.readyState = "complete" Then
                             booPageFlg = True
@@ -314,7 +314,7 @@ Public Class TimeList
                     ' match the page text exactly.
                     strFromPosition = Year(datFromDate) & "年" & Month(datFromDate) & "月"
                 Else
-                    strFromPosition = Year(datFromDate) & "年" & Month(datFromDate) & "月" & Day(datFromDate) & "日"
+                    strFromPosition = Year(datFromDate) & "年" & Month(datFromDate) & "月" & DateAndTime.Day(datFromDate) & "日"
                 End If
 
                 ' A flag set here means the last match for this same date was a split notice. The
@@ -351,7 +351,7 @@ Public Class TimeList
                             If mstrUnit = "m" Then
                                 strFromPosition = Year(datFromDate) & "年" & Month(datFromDate) & "月"
                             Else
-                                strFromPosition = Year(datFromDate) & "年" & Month(datFromDate) & "月" & Day(datFromDate) & "日"
+                                strFromPosition = Year(datFromDate) & "年" & Month(datFromDate) & "月" & DateAndTime.Day(datFromDate) & "日"
                             End If
                             ' Here the first <SMALL> held the date label itself. The search
                             ' restarts from the table start and takes the next occurrence of the
@@ -361,7 +361,7 @@ Public Class TimeList
                             If mstrUnit = "m" Then
                                 strFromPosition = Year(datFromDate) & "年" & Month(datFromDate) & "月"
                             Else
-                                strFromPosition = Year(datFromDate) & "年" & Month(datFromDate) & "月" & Day(datFromDate) & "日"
+                                strFromPosition = Year(datFromDate) & "年" & Month(datFromDate) & "月" & DateAndTime.Day(datFromDate) & "日"
                             End If
                             ' The open price is read from the <SMALL> that follows this second
                             ' occurrence.

@@ -306,7 +306,7 @@ namespace CandleChart {
             // Entry 0 is placed at the right end (x = days) and later entries move left, so a date
             // label appears every day_interval candles.
             for (int i = 0; i < days; i+=day_interval) {
-                ccCandle.DrawString(AlignString.Right_Middle, TextColor, FontFamily.GenericSansSerif, emSize, FontStyle.Regular, 
+                ccCandle.DrawString(AlignString.RightCenter, TextColor, FontFamily.GenericSansSerif, emSize, FontStyle.Regular, 
                                             x, lows, kds[i].date, -90);
                 x -= day_interval;
             }
@@ -316,14 +316,14 @@ namespace CandleChart {
             gp.DashPattern = new float[] {2.0f,3.0f};
 
             // 価格を描画
-            ccCandle.DrawString(AlignString.Center_Middle,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,lows,lows.ToString("#,##0"));
-            ccCandle.DrawString(AlignString.Center_Middle,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,hans,hans.ToString("#,##0"));
+            ccCandle.DrawString(AlignString.Center,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,lows,lows.ToString("#,##0"));
+            ccCandle.DrawString(AlignString.Center,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,hans,hans.ToString("#,##0"));
             ccCandle.DrawLine(gp,0,hans,days + 1,hans);
 
             // 価格補助線の描画
             int[] scales = PriceScales(lows,hans);
             foreach (int v in scales) {
-                ccCandle.DrawString(AlignString.Center_Middle,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,v,v.ToString("#,##0"));
+                ccCandle.DrawString(AlignString.Center,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,v,v.ToString("#,##0"));
                 ccCandle.DrawLine(gp, 0, v, days + 1, v);
             }
 
@@ -428,8 +428,8 @@ namespace CandleChart {
             // figure in the top-left corner of the data area.
             SizeF sSize = ccVolume.MeasereString(sigStr, new Font(FontFamily.GenericSansSerif, emSize));
             RectangleF r = ccVolume.DataClientRect;
-            ccVolume.DrawString(AlignString.Left_Bottom, TextColor, emSize, FontStyle.Bold, r.X, r.Y, max.ToString("#,##0"));
-            ccVolume.DrawString(AlignString.Left_Bottom,TextColor,emSize,FontStyle.Bold,r.X,r.Y - sSize.Height, sigStr);
+            ccVolume.DrawString(AlignString.LeftBottom, TextColor, emSize, FontStyle.Bold, r.X, r.Y, max.ToString("#,##0"));
+            ccVolume.DrawString(AlignString.LeftBottom,TextColor,emSize,FontStyle.Bold,r.X,r.Y - sSize.Height, sigStr);
 
             ccVolume.EndDrawing();
         }
