@@ -179,6 +179,7 @@ SkipLoop:
     Public Function C_ScreenSettingGet() As TypeC_ScreenSettingGet
         Dim lngI As Long 'レジストリから読みだした金融商品回数
         Dim lngZaiko As Long
+        Dim lngK As Long
 
         Dim typM_FinanceTimeList As TypeM_FinanceTimeList
         Dim typM_RegistryRead As TypeM_RegistryRead
@@ -333,8 +334,9 @@ SkipLoop:
                 If IsNothing(typM_RegistryRead.strFinanceCode2) Then
                 Else
                     '   List Roop Event
-                    For lngI = lngI + 1 To typM_RegistryRead.strFinanceCode2.Count - 1
-                        typM_FinanceTimeList = M_FinanceTimeList(typM_RegistryRead.strFinanceCode2(lngI), DateAdd(DateInterval.Day _
+                    For lngK = 0 To typM_RegistryRead.strFinanceCode2.Count - 1
+                        lngI = lngZaiko - typM_RegistryRead.strFinanceCode2.Count + lngK
+                        typM_FinanceTimeList = M_FinanceTimeList(typM_RegistryRead.strFinanceCode2(lngK), DateAdd(DateInterval.Day _
                             , -1 * typM_RegistryRead.lngTerm, Today), Today)
                         If typM_FinanceTimeList.booStatus = True Then
                             .arlListDate(lngI) = typM_FinanceTimeList.arlListDate

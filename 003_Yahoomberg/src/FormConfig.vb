@@ -233,7 +233,7 @@ Public Class FormConfig
 		'検索処理
 		lstTypeC_FinanceSearch = ControllerModule.C_FinanceSearch(TextBoxSearch.Text, _
 																															marlSelectCodeList1, _
-																															marlSelectNameList1)
+																															marlSelectCodeList2)
 		' On failure the earlier results stay in both the lists and ListBoxSearch.
 		If lstTypeC_FinanceSearch.booStatus = True Then
 			' These lists replace the earlier results. ListBoxSearch is rebuilt from the name list

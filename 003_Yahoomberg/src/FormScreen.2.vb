@@ -231,4 +231,132 @@ Partial Public Class FormScreen
         ScreenInformationUpdateEnd()
     End Sub
 
+    ''' <summary>
+    ''' Shows that a data load is running.
+    ''' </summary>
+    Private Sub ScreenInformationUpdateStart()
+        Me.Cursor = Cursors.WaitCursor
+    End Sub
+    ''' <summary>
+    ''' Shows the Nikkei and TOPIX figures of the last load and ends the update.
+    ''' </summary>
+    Private Sub ScreenInformationUpdateEnd()
+        With mtypScreenDataGet
+            LabelNikkTorihikiNe.Text = .strNikkTorihikiNe
+            LabelNikkZenHi.Text = .strNikkZenHiNe & " (" & .strNikkZenHiR & "%)"
+            LabelNikkFlag.Text = mFncFugouMark(.strNikkFugou)
+            LabelNikkFlag.ForeColor = mFncFugouColor(.strNikkFugou)
+            LabelNikkZenHi.ForeColor = LabelNikkFlag.ForeColor
+
+            LabelTopixTorihikiNe.Text = .strTopixTorihikiNe
+            LabelTopixZenHi.Text = .strTopixZenHiNe & " (" & .strTopixZenHiR & "%)"
+            LabelTopixFlag.Text = mFncFugouMark(.strTopixFugou)
+            LabelTopixFlag.ForeColor = mFncFugouColor(.strTopixFugou)
+            LabelTopixZenHi.ForeColor = LabelTopixFlag.ForeColor
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+    ''' <summary>
+    ''' ▲ for a rise and ▼ for a fall; nothing when unchanged or unknown.
+    ''' </summary>
+    Private Function mFncFugouMark(ByVal strFugou As String) As String
+        Select Case strFugou
+            Case "+"
+                Return "▲"
+            Case "-"
+                Return "▼"
+            Case Else
+                Return ""
+        End Select
+    End Function
+    ''' <summary>
+    ''' The ticker's colours: lime for a rise, red for a fall, gray otherwise.
+    ''' </summary>
+    Private Function mFncFugouColor(ByVal strFugou As String) As Color
+        Select Case strFugou
+            Case "+"
+                Return Color.Lime
+            Case "-"
+                Return Color.Red
+            Case Else
+                Return Color.Gray
+        End Select
+    End Function
+    ''' <summary>
+    ''' Shows the next watched stock in the detail panels, and in Panel7 its chart and the photo
+    ''' news by turns. mlngDetailsIndex is the stock shown next and mlngNewsIndex the next photo.
+    ''' </summary>
+    Private Sub TimerDetailsSet_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerDetailsSet.Tick
+        If IsNothing(mtypScreenDataGet.strFinanceName) Then Exit Sub
+        If mtypScreenDataGet.strFinanceName.Count = 0 Then Exit Sub
+        If mlngDetailsIndex > mtypScreenDataGet.strFinanceName.Count - 1 Then mlngDetailsIndex = 0
+
+        With mtypScreenDataGet
+            LabelFinanceName.Text = .strFinanceName(mlngDetailsIndex)
+            LabelTorihikiNe.Text = .strTorihikiNe(mlngDetailsIndex)
+            If mFncFugouMark(.strZenFugou(mlngDetailsIndex)) = "" Then
+                LabelZenHi.Text = "unch"
+            Else
+                LabelZenHi.Text = mFncFugouMark(.strZenFugou(mlngDetailsIndex)) & .strZenHiNe(mlngDetailsIndex) & " (" & .strZenHiR(mlngDetailsIndex) & "%)"
+            End If
+            LabelZenHi.ForeColor = mFncFugouColor(.strZenFugou(mlngDetailsIndex))
+            LabelZenOwari.Text = .strZenOwari(mlngDetailsIndex)
+            LabelDekidaka.Text = .strDekidaka(mlngDetailsIndex)
+            LabelJikaSougaku.Text = .strJikaSougaku(mlngDetailsIndex)
+            LabelHajimeNe.Text = .strHajimeNe(mlngDetailsIndex)
+            LabelTakaNe.Text = .strTakaNe(mlngDetailsIndex)
+            LabelYasuNe.Text = .strYasuNe(mlngDetailsIndex)
+            LabelUriKehai.Text = .strUriKehai(mlngDetailsIndex)
+            LabelKaiKehai.Text = .strKaiKehai(mlngDetailsIndex)
+            LabelHakkzumi.Text = .strHakkzumi(mlngDetailsIndex)
+            LabelHaitouR.Text = .strHaitouR(mlngDetailsIndex)
+            LabelOneKabuHaito.Text = .strOneKabuHaito(mlngDetailsIndex)
+            LabelKabukaSyuekiR.Text = .strKabukaSyuekiR(mlngDetailsIndex)
+            LabelOneKabuRieki.Text = .strOneKabuRieki(mlngDetailsIndex)
+            LabelJyunSisanBaiR.Text = .strJyunSisanBaiR(mlngDetailsIndex)
+            LabelOneKabuKabunusi.Text = .strOneKabuKabunusi(mlngDetailsIndex)
+            LabelKabunusiSihonHiR.Text = .strKabunusiSihonHiR(mlngDetailsIndex)
+            LabelKabunusiShihonRiekiR.Text = .strKabunusiShihonRiekiR(mlngDetailsIndex)
+            LabelSouSisanRiekiR.Text = .strSouSisanRiekiR(mlngDetailsIndex)
+            LabelTyouseiOneKabueki.Text = .strTyouseiOneKabueki(mlngDetailsIndex)
+            LabelKessan.Text = .strKessan(mlngDetailsIndex)
+            LabelTangenKabu.Text = .strTangenKabu(mlngDetailsIndex)
+        End With
+
+        ' The chart on one turn, the next photo on the other; whichever is missing gives way.
+        If (mbooShowFlag Or mFncPhotoCount() = 0) AndAlso mFncChartDraw(mlngDetailsIndex) Then
+            WebBrowserPhoto.Visible = False
+            CandleChart.Visible = True
+        ElseIf mFncPhotoCount() > 0 Then
+            If mlngNewsIndex > mtypScreenDataGet.strPhotoLink.Count - 1 Then mlngNewsIndex = 0
+            WebBrowserPhoto.DocumentText = "<html><body><img src=""" & mtypScreenDataGet.strPhotoLink(mlngNewsIndex) & _
+                """><p>" & System.Net.WebUtility.HtmlEncode(mtypScreenDataGet.strNewsText(mlngNewsIndex)) & "</p></body></html>"
+            mlngNewsIndex += 1
+            CandleChart.Visible = False
+            WebBrowserPhoto.Visible = True
+        End If
+        mbooShowFlag = Not mbooShowFlag
+        mlngDetailsIndex += 1
+    End Sub
+    Private Function mFncPhotoCount() As Long
+        If IsNothing(mtypScreenDataGet.strPhotoLink) Then Return 0
+        Return mtypScreenDataGet.strPhotoLink.Count
+    End Function
+    ''' <summary>
+    ''' Draws the candle chart of the stock at lngIndex from its price history. False when no
+    ''' chart term is set or the history was not read.
+    ''' </summary>
+    Private Function mFncChartDraw(ByVal lngIndex As Long) As Boolean
+        Dim kdsData As Global.CandleChart.KabukaData()
+        With mtypScreenSettingGet
+            If .lngTerm = 0 OrElse IsNothing(.arlListDate) OrElse lngIndex > UBound(.arlListDate) Then Return False
+            If IsNothing(.arlListDate(lngIndex)) OrElse .arlListDate(lngIndex).Count = 0 Then Return False
+            kdsData = ToKabukaData(.arlListDate(lngIndex), .arlHajimeNe(lngIndex), .arlTakaNe(lngIndex), _
+                                   .arlYasuNe(lngIndex), .arlOwariNe(lngIndex), .arlDekidaka(lngIndex))
+        End With
+        ' A date label about every sixth of the term.
+        CandleChart.DrawChart(kdsData, kdsData.Length, Math.Max(1, kdsData.Length \ 6))
+        Return True
+    End Function
+
 End Class

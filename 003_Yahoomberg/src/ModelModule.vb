@@ -151,6 +151,53 @@ Module ModelModule
 
 #End Region
 
+#Region " 時系列取得メソッド "
+
+    ''' <summary>
+    ''' Daily history from FromDate to ToDate, newest first. The lists hold ListCount rows and are
+    ''' empty when the fetch fails.
+    ''' </summary>
+    Function M_FinanceTimeList(ByVal FinanceCode As String, ByVal FromDate As Date, ByVal ToDate As Date) As TypeM_FinanceTimeList
+
+        Dim Ent As New FinanceFrameworkNet.TimeList
+        Dim mtypResult As New TypeM_FinanceTimeList
+        Dim i As Long
+
+        mtypResult.arlListDate = New ArrayList
+        mtypResult.arlHajimeNe = New ArrayList
+        mtypResult.arlTakaNe = New ArrayList
+        mtypResult.arlYasuNe = New ArrayList
+        mtypResult.arlOwariNe = New ArrayList
+        mtypResult.arlDekidaka = New ArrayList
+        mtypResult.arlTyoseiOwariNe = New ArrayList
+
+        Ent.TimeOut = 3
+        Ent.FinanceCode = FinanceCode
+        Ent.FromDate = FromDate
+        Ent.ToDate = ToDate
+        Ent.Unit = "d"
+        Ent.ReportGet()
+
+        If Ent.ResultStatus = True Then
+            For i = 0 To Ent.ListCount - 1
+                mtypResult.arlListDate.Add(Ent.ListDate(i))
+                mtypResult.arlHajimeNe.Add(Ent.HajimeNe(i))
+                mtypResult.arlTakaNe.Add(Ent.TakaNe(i))
+                mtypResult.arlYasuNe.Add(Ent.YasuNe(i))
+                mtypResult.arlOwariNe.Add(Ent.OwariNe(i))
+                mtypResult.arlDekidaka.Add(Ent.Dekidaka(i))
+                mtypResult.arlTyoseiOwariNe.Add(Ent.TyoseiOwariNe(i))
+            Next
+            mtypResult.lngListCount = Ent.ListCount
+        End If
+
+        mtypResult.booStatus = Ent.ResultStatus
+        Return mtypResult
+
+    End Function
+
+#End Region
+
 #Region " 銘柄検索メソッド "
 
     ''' <summary>
