@@ -11,7 +11,6 @@ Partial Public Class FormScreen
     End Sub
     Private Sub FormScreen_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
-        Dim frmWait As New FormWait
         Dim typWindowSatus As TypeC_WindowStatusRead
         typWindowSatus = C_WindowStatusRead()
         Me.WindowState = typWindowSatus.FormWindowState
@@ -26,6 +25,15 @@ Partial Public Class FormScreen
             ToolStripMenuItemAll.Checked = True
         End If
 
+        ScreenSettingLoad(sender, e)
+    End Sub
+    ''' <summary>
+    ''' Reads the settings and the data and lays out the screen: at start-up and after the
+    ''' settings dialog saved new settings.
+    ''' </summary>
+    Private Sub ScreenSettingLoad(sender As Object, e As System.EventArgs)
+
+        Dim frmWait As New FormWait
         ' The first TimerDataGet_Tick call below replaces this whole structure.
         mtypScreenDataGet.booStatus = False
         mlngDetailsIndex = 0
@@ -358,5 +366,74 @@ Partial Public Class FormScreen
         CandleChart.DrawChart(kdsData, kdsData.Length, Math.Max(1, kdsData.Length \ 6))
         Return True
     End Function
+
+    ''' <summary>
+    ''' 設定: FormConfig modally; the screen takes the settings it saved, where the window stands.
+    ''' </summary>
+    Private Sub ToolStripMenuItemSetting_Click(sender As Object, e As System.EventArgs) Handles ToolStripMenuItemSetting.Click
+        Dim frmConfig As New FormConfig
+        ModuleYahoomberg.LinkConfigStatus = False
+        frmConfig.ShowDialog(Me)
+        frmConfig.Dispose()
+        If ModuleYahoomberg.LinkConfigStatus = True Then
+            ScreenSettingLoad(sender, e)
+        End If
+    End Sub
+    Private Sub ToolStripMenuItemUpdate_Click(sender As Object, e As System.EventArgs) Handles ToolStripMenuItemUpdate.Click
+        TimerDataGet_Tick(sender, e)
+    End Sub
+    ''' <summary>
+    ''' 全画面表示: CheckOnClick has already turned the check when this runs.
+    ''' </summary>
+    Private Sub ToolStripMenuItemAll_Click(sender As Object, e As System.EventArgs) Handles ToolStripMenuItemAll.Click
+        If ToolStripMenuItemAll.Checked = True Then
+            Me.ControlBox = False
+            Me.WindowState = FormWindowState.Maximized
+            Me.Text = ""
+        Else
+            Me.ControlBox = True
+            Me.WindowState = FormWindowState.Normal
+            Me.Text = "Telroro Yahoomberg"
+        End If
+    End Sub
+    Private Sub ToolStripMenuItemHelp_Click(sender As Object, e As System.EventArgs) Handles ToolStripMenuItemHelp.Click
+        mSubURLOpen("http://" & Label5.Text)
+    End Sub
+    Private Sub ToolStripMenuItemVersion_Click(sender As Object, e As System.EventArgs) Handles ToolStripMenuItemVersion.Click
+        Dim objBasicService As New FinanceFrameworkNet.BasicService
+        MsgBox("Yahoomberg Version " & Application.ProductVersion & vbCrLf & _
+               "FinanceFrameworkNet Version " & objBasicService.FrameworkVersion, MsgBoxStyle.Information, "Yahoomberg")
+    End Sub
+    Private Sub ToolStripMenuItemEnd_Click(sender As Object, e As System.EventArgs) Handles ToolStripMenuItemEnd.Click
+        Me.Close()
+    End Sub
+    ''' <summary>
+    ''' A ticker label opens the quote page of the stock it shows: label n's URL is mFinanceURL(n - 1).
+    ''' </summary>
+    Private Sub Label1Scroll_Click(sender As Object, e As System.EventArgs) Handles Label1Scroll1.Click, Label1Scroll2.Click, Label1Scroll3.Click, Label1Scroll4.Click, Label1Scroll5.Click
+        Dim lngIndex As Long = Array.IndexOf(New Label() {Label1Scroll1, Label1Scroll2, Label1Scroll3, Label1Scroll4, Label1Scroll5}, sender)
+        If mFinanceURL(lngIndex) <> "" Then mSubURLOpen(mFinanceURL(lngIndex))
+    End Sub
+    Private Sub LabelNewsText_Click(sender As Object, e As System.EventArgs) Handles LabelNewsText.Click
+        Dim lngIndex As Long = mtypScreenDataGet.strListNewsText.IndexOf(LabelNewsText.Text)
+        If lngIndex >= 0 Then mSubURLOpen(mtypScreenDataGet.strListNewsLink(lngIndex))
+    End Sub
+    ''' <summary>
+    ''' The chart lays itself out when it first shows, so the shown stock's chart is drawn again.
+    ''' </summary>
+    Private Sub CandleChart_Load(sender As Object, e As System.EventArgs) Handles CandleChart.Load
+        If mlngDetailsIndex > 0 Then mFncChartDraw(mlngDetailsIndex - 1)
+    End Sub
+    ''' <summary>
+    ''' Opens a URL in the default browser. This Mono's Process.Start(url) finds no handler, so on
+    ''' Unix xdg-open is started instead.
+    ''' </summary>
+    Private Sub mSubURLOpen(ByVal strURL As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", strURL)
+        Else
+            Process.Start(strURL)
+        End If
+    End Sub
 
 End Class

@@ -84,4 +84,112 @@ Public Class FormTests
         Assert.Equal(30, typRead.lngTerm)
     End Sub
 
+    ''' <summary>
+    ''' Puts a recording xdg-open first on PATH and returns the file it writes each URL to.
+    ''' </summary>
+    Private Shared Function RecordingBrowser() As String
+        Dim strDir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(strDir)
+        IO.File.WriteAllText(IO.Path.Combine(strDir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & strDir & "/opened""" & vbLf)
+        Process.Start("chmod", "+x " & IO.Path.Combine(strDir, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", strDir & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return IO.Path.Combine(strDir, "opened")
+    End Function
+
+    Private Shared Function Opened(ByVal strFile As String) As String
+        Dim datEnd As Date = Now.AddSeconds(5)
+        Do Until IO.File.Exists(strFile) OrElse Now > datEnd
+            Threading.Thread.Sleep(50)
+        Loop
+        Return IO.File.ReadAllText(strFile).Trim()
+    End Function
+
+    Private Shared Sub Click(ByVal objControl As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objControl, New Object() {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub LabelsAndHelpOpenTheirPages()
+        SaveSettings({"4689.t"}, {}, 0)
+        Using objForm As New FormScreen
+            objForm.Show()
+            objForm.Label1Scroll1.Left = -10000
+            objForm.LabelNewsText.Left = -100000
+            Pump(300)
+
+            Dim strFile As String = RecordingBrowser()
+            Click(objForm.Label1Scroll1)
+            Assert.Equal("http://quote.yahoo.co.jp/q?s=4689.t&d=t", Opened(strFile))
+
+            strFile = RecordingBrowser()
+            Click(objForm.LabelNewsText)
+            Dim objNews As New FinanceFrameworkNet.News
+            objNews.NewsGet("", "bus_all", Today)
+            Assert.Equal(objNews.DetailsLink(objNews.NewsText.IndexOf(objForm.LabelNewsText.Text)), Opened(strFile))
+
+            strFile = RecordingBrowser()
+            objForm.ToolStripMenuItemHelp.PerformClick()
+            Assert.Equal("http://www.vendorhome.example", Opened(strFile))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpdateRefillsTheData()
+        SaveSettings({"4689.t"}, {}, 0)
+        Using objForm As New FormScreen
+            objForm.Show()
+            SaveSettings({"4689.t", "7203.t"}, {}, 0)
+            objForm.ToolStripMenuItemUpdate.PerformClick()
+            RunPrivate(objForm, "TimerDetailsSet_Tick")
+            Assert.Equal("トヨタ自動車", objForm.LabelFinanceName.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AllTogglesFullScreenAndEndCloses()
+        SaveSettings({"4689.t"}, {}, 0)
+        Dim objForm As New FormScreen
+        objForm.Show()
+        ' Without a window manager the virtual display maximizes nothing, so WindowState is not read.
+        objForm.ToolStripMenuItemAll.PerformClick()
+        Assert.True(objForm.ToolStripMenuItemAll.Checked)
+        Assert.False(objForm.ControlBox)
+        Assert.Equal("", objForm.Text)
+        objForm.ToolStripMenuItemAll.PerformClick()
+        Assert.True(objForm.ControlBox)
+        Assert.Equal("Telroro Yahoomberg", objForm.Text)
+
+        objForm.ToolStripMenuItemEnd.PerformClick()
+        Assert.True(objForm.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub SettingReloadsTheScreenAfterOK()
+        SaveSettings({"4689.t"}, {}, 0)
+        Using objForm As New FormScreen
+            objForm.Show()
+            objForm.Left = 123
+            ' The dialog is modal: a timer of this thread fills and saves it.
+            Dim objTimer As New Timer With {.Interval = 100}
+            AddHandler objTimer.Tick, Sub()
+                                          Dim objConfig As FormConfig = Application.OpenForms.OfType(Of FormConfig)().FirstOrDefault()
+                                          If objConfig Is Nothing OrElse Not objConfig.Visible Then Exit Sub
+                                          objTimer.Stop()
+                                          objConfig.TextBoxSearch.Text = "7203"
+                                          objConfig.ButtonSearch.PerformClick()
+                                          objConfig.ListBoxSearch.SelectedIndex = 0
+                                          objConfig.ButtonSelect1.PerformClick()
+                                          objConfig.ButtonOK.PerformClick()
+                                      End Sub
+            objTimer.Start()
+            objForm.ToolStripMenuItemSetting.PerformClick()
+            Assert.True(ModuleYahoomberg.LinkConfigStatus)
+            Assert.Equal(123, objForm.Left)
+            ' The details timer may have run during the load: one of two turns shows the new stock.
+            Dim strFirst As String = objForm.LabelFinanceName.Text
+            RunPrivate(objForm, "TimerDetailsSet_Tick")
+            Assert.Contains("トヨタ自動車", {strFirst, objForm.LabelFinanceName.Text})
+        End Using
+    End Sub
+
 End Class
