@@ -32,6 +32,7 @@ namespace mshtml
 		private volatile string state = "loading";
 		private Uri url;
 		private string html = "";
+		private HtmlDocument parsed;	// the page parsed once, on the first links or images
 
 		public void write(params object[] psarray)
 		{
@@ -86,8 +87,11 @@ namespace mshtml
 
 		private HTMLElementCollection Select(string xpath)
 		{
-			HtmlDocument parsed = new HtmlDocument();
-			parsed.LoadHtml(html);
+			if (parsed == null)
+			{
+				parsed = new HtmlDocument();
+				parsed.LoadHtml(html);
+			}
 			List<HTMLElement> items = new List<HTMLElement>();
 			HtmlNodeCollection nodes = parsed.DocumentNode.SelectNodes(xpath);
 			if (nodes != null)
