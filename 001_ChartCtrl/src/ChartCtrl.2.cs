@@ -139,11 +139,11 @@ namespace ChartCtrl
 					break;
 
 				case Shape.Circle:
-					g.DrawEllipse (pen, x, y, r, r);
+					g.DrawEllipse (pen, x-r, y-r, 2*r, 2*r);
 					break;
 
 				case Shape.FillCircle:
-					g.FillEllipse (brush, x, y, r, r);
+					g.FillEllipse (brush, x-r, y-r, 2*r, 2*r);
 					break;
 
 				case Shape.Box:

@@ -77,6 +77,7 @@ namespace ChartCtrl
 		public ChartCtrl()
 		{
 			InitializeComponent();
+			CrossLineCursorEnabled = crossLineCursorEnabled;
 		}
 
 		private void ChartCtrl_Load(object sender, EventArgs e)
@@ -214,34 +215,38 @@ namespace ChartCtrl
 
 		public void FillPie(Brush brush, float x, float y, float width, float height, float startAngle, float sweepAngle)
 		{
-			// No transform is set here, so whatever the previous drawing call left on g applies.
-			// The same holds for the other pie and arc calls.
+			g.Transform = matrix_base;
 			g.FillPie(brush, WorldRectangle(new ChartRect(x, y, width, height)), startAngle, sweepAngle);
 		}
 		public void FillPie(Color color, double x, double y, double width, double height, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.FillPie(new SolidBrush(color), WorldRectangle(new ChartRect(x, y, width, height)), (float)startAngle, (float)sweepAngle);
 		}
 		public void FillPie(Brush brush, ChartRect rect, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.FillPie(brush, WorldRectangle(rect), (float)startAngle, (float)sweepAngle);
 		}
 		public void FillPie(Color color, ChartRect rect, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.FillPie(new SolidBrush(color), WorldRectangle(rect), (float)startAngle, (float)sweepAngle);
 		}
 
 		public void FillRegion(Brush brush, Region region)
 		{
 			g.Transform = matrix_base;
-			// The caller's region is transformed in place, so passing the same region again scales
-			// it a second time. The same holds for the path and region calls below.
+			// A copy is transformed, so the caller's region keeps its data coordinates for reuse.
+			// The same holds for the path and region calls below.
+			region = region.Clone();
 			region.Transform(matrix_DataToWorld);
 			g.FillRegion(brush, region);
 		}
 		public void FillRegion(Color color, Region region)
 		{
 			g.Transform = matrix_base;
+			region = region.Clone();
 			region.Transform(matrix_DataToWorld);
 			g.FillRegion(new SolidBrush(color), region);
 		}
@@ -249,12 +254,14 @@ namespace ChartCtrl
 		public void FillPath(Brush brush, GraphicsPath path)
 		{
 			g.Transform = matrix_base;
+			path = (GraphicsPath)path.Clone();
 			path.Transform(matrix_DataToWorld);
 			g.FillPath(brush, path);
 		}
 		public void FillPath(Color color, GraphicsPath path)
 		{
 			g.Transform = matrix_base;
+			path = (GraphicsPath)path.Clone();
 			path.Transform(matrix_DataToWorld);
 			g.FillPath(new SolidBrush(color), path);
 		}
@@ -325,47 +332,57 @@ namespace ChartCtrl
 
 		public void DrawArc(Pen pen, double x, double y, double width, double height, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.DrawArc(pen, WorldRectangle(new ChartRect(x, y, width, height)), (float)startAngle, (float)sweepAngle);
 		}
 		public void DrawArc(Color color, int penWidth, double x, double y, double width, double height, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.DrawArc(new Pen(color, penWidth), WorldRectangle(new ChartRect(x, y, width, height)), (float)startAngle, (float)sweepAngle);
 		}
 		public void DrawArc(Pen pen, ChartRect rect, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.DrawArc(pen, WorldRectangleF(rect), (float)startAngle, (float)sweepAngle);
 		}
 		public void DrawArc(Color color, int penWidth, ChartRect rect, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.DrawArc(new Pen(color, penWidth), WorldRectangleF(rect), (float)startAngle, (float)sweepAngle);
 		}
 
 		public void DrawPie(Pen pen, float x, float y, float width, float height, float startAngle, float sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.DrawPie(pen, WorldRectangle(new ChartRect(x, y, width, height)), startAngle, sweepAngle);
 		}
 		public void DrawPie(Color color, int penWidth, double x, double y, double width, double height, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.DrawPie(new Pen(color, penWidth), WorldRectangle(new ChartRect(x, y, width, height)), (float)startAngle, (float)sweepAngle);
 		}
 		public void DrawPie(Pen pen, ChartRect rect, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.DrawPie(pen, WorldRectangleF(rect), (float)startAngle, (float)sweepAngle);
 		}
 		public void DrawPie(Color color, int penWidth, ChartRect rect, double startAngle, double sweepAngle)
 		{
+			g.Transform = matrix_base;
 			g.DrawPie(new Pen(color, penWidth), WorldRectangleF(rect), (float)startAngle, (float)sweepAngle);
 		}
 
 		public void DrawPath(Pen pen, GraphicsPath path)
 		{
 			g.Transform = matrix_base;
+			path = (GraphicsPath)path.Clone();
 			path.Transform(matrix_DataToWorld);
 			g.DrawPath(pen, path);
 		}
 		public void DrawPath(Color color, int penWidth, GraphicsPath path)
 		{
 			g.Transform = matrix_base;
+			path = (GraphicsPath)path.Clone();
 			path.Transform(matrix_DataToWorld);
 			g.DrawPath(new Pen(color, penWidth), path);
 		}
@@ -817,6 +834,7 @@ namespace ChartCtrl
 		public void SetClip(Region region, CombineMode cm)
 		{
 			g.Transform = matrix_base;
+			region = region.Clone();
 			region.Transform(matrix_DataToWorld);
 			g.SetClip(region, cm);
 		}
@@ -824,6 +842,7 @@ namespace ChartCtrl
 		public void SetClip(GraphicsPath path)
 		{
 			g.Transform = matrix_base;
+			path = (GraphicsPath)path.Clone();
 			path.Transform(matrix_DataToWorld);
 			g.SetClip(path);
 		}
@@ -831,6 +850,7 @@ namespace ChartCtrl
 		public void SetClip(GraphicsPath path, CombineMode cm)
 		{
 			g.Transform = matrix_base;
+			path = (GraphicsPath)path.Clone();
 			path.Transform(matrix_DataToWorld);
 			g.SetClip(path, cm);
 		}
@@ -840,28 +860,28 @@ namespace ChartCtrl
 			g.ResetClip();
 		}
 
-		public void IsVisible(PointF point)
+		public bool IsVisible(PointF point)
 		{
 			g.Transform = matrix_base;
-			g.IsVisible(WorldPoint(point));
+			return g.IsVisible(WorldPoint(point));
 		}
 
-		public void IsVisible(ChartRect rect)
+		public bool IsVisible(ChartRect rect)
 		{
 			g.Transform = matrix_base;
-			g.IsVisible(WorldRectangleF(rect));
+			return g.IsVisible(WorldRectangleF(rect));
 		}
 
-		public void IsVisible(double x, double y)
+		public bool IsVisible(double x, double y)
 		{
 			g.Transform = matrix_base;
-			g.IsVisible(WorldX(x), WorldY(y));
+			return g.IsVisible(WorldX(x), WorldY(y));
 		}
 
-		public void IsVisible(double x, double y, double width, double height)
+		public bool IsVisible(double x, double y, double width, double height)
 		{
 			g.Transform = matrix_base;
-			g.IsVisible(WorldX(x), WorldY(y), WorldWidth(width), WorldHeight(height));
+			return g.IsVisible(WorldX(x), WorldY(y), WorldWidth(width), WorldHeight(height));
 		}
 
 		public void TranslateClip(double dx, double dy)
@@ -878,6 +898,7 @@ namespace ChartCtrl
 		public void ExcludeClip(Region region)
 		{
 			g.Transform = matrix_base;
+			region = region.Clone();
 			region.Transform(matrix_DataToWorld);
 			g.ExcludeClip(region);
 		}
@@ -890,12 +911,22 @@ namespace ChartCtrl
 		public void IntersectClip(Region region)
 		{
 			g.Transform = matrix_base;
+			region = region.Clone();
 			region.Transform(matrix_DataToWorld);
 			g.IntersectClip(region);
 		}
 
 		protected override void Dispose(bool disposing)
 		{
+			if (disposing && (g != null))
+			{
+				g.Dispose();
+			}
+			if (disposing && (metafile[mf_index] != null))
+			{
+				metafile[mf_index].Dispose();
+				memoryStream[mf_index].Dispose();
+			}
 			if (disposing && (components != null))
 			{
 				components.Dispose();
@@ -1237,7 +1268,7 @@ namespace ChartCtrl
 				return;
 			}
 			// The saved file is the stream the metafile was recorded into.
-			byte[] buf = memoryStream[mf_index].GetBuffer();
+			byte[] buf = memoryStream[mf_index].ToArray();
 
 			SaveFileDialog saveFileDialog1 = new SaveFileDialog();
 			saveFileDialog1.Title = "EMFファイルの保存";
@@ -1267,6 +1298,7 @@ namespace ChartCtrl
 			{
 				bitmap.Save(saveFileDialog1.FileName);
 			}
+			bitmap.Dispose();
 		}
 
 		private void PrintPreview_ToolStripMenuItem_Click(object sender, EventArgs e)
@@ -1329,8 +1361,8 @@ namespace ChartCtrl
 		private void contextMenuStrip1_Closed(object sender, ToolStripDropDownClosedEventArgs e)
 		{
 			// The flag lets the left click that closed the menu be ignored instead of starting the
-			// cursor.
-			ContextMenueTipClosedEvent = true;
+			// cursor. A menu closed by a key, an item or another window takes no click from here.
+			ContextMenueTipClosedEvent = (e.CloseReason == ToolStripDropDownCloseReason.AppClicked);
 		}
 		#endregion
 
@@ -1341,8 +1373,9 @@ namespace ChartCtrl
 			set { this.rightMouseMenuEnabled = value; }
 		}
 		/// <summary>
-		/// The mouse handlers are attached only by this setter, so the field's initial true alone
-		/// attaches none.
+		/// The mouse handlers are attached only by this setter, which the constructor calls with the
+		/// field's initial true. Any earlier handlers are removed first, so setting true twice
+		/// attaches them once.
 		/// </summary>
 		public bool CrossLineCursorEnabled
 		{
@@ -1350,19 +1383,16 @@ namespace ChartCtrl
 			set
 			{
 				crossLineCursorEnabled = value;
+				this.MouseDown -= new System.Windows.Forms.MouseEventHandler(this.ChartCtrl_MouseDown);
+				this.MouseMove -= new System.Windows.Forms.MouseEventHandler(this.ChartCtrl_MouseMove);
+				this.MouseUp -= new System.Windows.Forms.MouseEventHandler(this.ChartCtrl_MouseUp);
+				this.Leave -= new EventHandler(this.ChartCtrl_Leave);
 				if (value)
 				{
 					this.MouseDown += new System.Windows.Forms.MouseEventHandler(this.ChartCtrl_MouseDown);
 					this.MouseMove += new System.Windows.Forms.MouseEventHandler(this.ChartCtrl_MouseMove);
 					this.MouseUp += new System.Windows.Forms.MouseEventHandler(this.ChartCtrl_MouseUp);
 					this.Leave += new EventHandler(this.ChartCtrl_Leave);
-				}
-				else
-				{
-					this.MouseDown -= new System.Windows.Forms.MouseEventHandler(this.ChartCtrl_MouseDown);
-					this.MouseMove -= new System.Windows.Forms.MouseEventHandler(this.ChartCtrl_MouseMove);
-					this.MouseUp -= new System.Windows.Forms.MouseEventHandler(this.ChartCtrl_MouseUp);
-					this.Leave -= new EventHandler(this.ChartCtrl_Leave);
 				}
 			}
 		}
@@ -1464,8 +1494,10 @@ namespace ChartCtrl
 
 		private void ShowLocationTip(int x, int y)
 		{
-			double x0 = DataX(x);
-			double y0 = DataY(y);
+			// Paint stretches the recording to the current client area, so the pixel is first
+			// scaled back to the client size that BeginDrawing recorded.
+			double x0 = DataX((float)(x * client_width / ClientRectangle.Width));
+			double y0 = DataY((float)(y * client_height / ClientRectangle.Height));
 			string lb_x = x0.ToString(format_x);
 			string lb_y = y0.ToString(format_y);
 			string str;

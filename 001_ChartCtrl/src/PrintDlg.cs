@@ -279,13 +279,13 @@ namespace ChartCtrl
 			if (!OnThePrintableArea(image_rect.Right, image_rect.Y))
 			{
 				// 矩形右端がPrintableAreaからはずれていたら、矩形幅をPrintableAreaの右端に合わせる
-				image_rect.Width = printable_rect.Width-1;
+				image_rect.Width = printable_rect.Right - image_rect.X - 1;
 			}
 
 			if (!OnThePrintableArea(image_rect.X, image_rect.Bottom))
 			{
 				// 矩形下端がPrintableAreaからはずれていたら、矩形高さをPrintableAreaの下端に合わせる
-				image_rect.Height = printable_rect.Height-1;
+				image_rect.Height = printable_rect.Bottom - image_rect.Y - 1;
 			}
 		}
 		private void InitImageRectangle()
