@@ -77,7 +77,10 @@ public class ChartCtrlTests
 			chart.BeginDrawing(new RectangleF(0, 0, 100, 100), 0, 100, 0, 100);
 			Graphics g = Graphics.FromImage(bitmap);
 			g.Clear(Color.White);
-			typeof(ChartCtrl.ChartCtrl).GetField("g", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(chart, g);
+			// The chart draws onto the bitmap in place of its recording, which Mono leaves blank.
+			FieldInfo field = typeof(ChartCtrl.ChartCtrl).GetField("g", BindingFlags.NonPublic | BindingFlags.Instance);
+			((Graphics)field.GetValue(chart)).Dispose();
+			field.SetValue(chart, g);
 			chart.DrawString(Color.Blue, 8, FontStyle.Regular, 50, 50, "x");
 			chart.FillPie(Color.Red, new ChartRect(0, 0, 20, 20), 0, 360);
 			chart.EndDrawing();
