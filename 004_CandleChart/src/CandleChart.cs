@@ -245,7 +245,8 @@ namespace CandleChart {
             // 最高値と最安値の抽出
             int hans = int.MinValue;
             // The range covers the averages as well as each day's extremes, so the moving-average
-            // lines stay inside the plotted area.
+            // lines stay inside the plotted area. A negative average marks one not available and
+            // does not lower the range.
             int lows = int.MaxValue;
             // Reads kds[0] to kds[days - 1], so kds must hold at least days entries.
             for (int i = 0; i < days; i++) {
@@ -264,13 +265,13 @@ namespace CandleChart {
                 if (lows > kds[i].yasune) {
                     lows = kds[i].yasune;
                 }
-                if (lows > kds[i].ave5) {
+                if (kds[i].ave5 >= 0 && lows > kds[i].ave5) {
                     lows = (int)kds[i].ave5;
                 }
-                if (lows > kds[i].ave25) {
+                if (kds[i].ave25 >= 0 && lows > kds[i].ave25) {
                     lows = (int)kds[i].ave25;
                 }
-                if (lows > kds[i].ave75) {
+                if (kds[i].ave75 >= 0 && lows > kds[i].ave75) {
                     lows = (int)kds[i].ave75;
                 }
             }
@@ -326,6 +327,7 @@ namespace CandleChart {
                 ccCandle.DrawString(AlignString.Center,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,v,v.ToString("#,##0"));
                 ccCandle.DrawLine(gp, 0, v, days + 1, v);
             }
+            gp.Dispose();
 
             x = days;
             // Candles use the same right-to-left placement as the date labels, one unit per entry.
@@ -426,7 +428,9 @@ namespace CandleChart {
 
             // The unit text is measured so that it can be placed one line above the maximum-volume
             // figure in the top-left corner of the data area.
-            SizeF sSize = ccVolume.MeasereString(sigStr, new Font(FontFamily.GenericSansSerif, emSize));
+            Font sFont = new Font(FontFamily.GenericSansSerif, emSize);
+            SizeF sSize = ccVolume.MeasereString(sigStr, sFont);
+            sFont.Dispose();
             RectangleF r = ccVolume.DataClientRect;
             ccVolume.DrawString(AlignString.LeftBottom, TextColor, emSize, FontStyle.Bold, r.X, r.Y, max.ToString("#,##0"));
             ccVolume.DrawString(AlignString.LeftBottom,TextColor,emSize,FontStyle.Bold,r.X,r.Y - sSize.Height, sigStr);

@@ -21,7 +21,11 @@ public class CandleChartTests
 			chart.DrawChart(Made(30), 30, 5);
 			var volume = (ChartCtrl.ChartCtrl)chart.Controls.Cast<Control>().Single(c => c.Name == "ccVolume");
 			Assert.Equal(volume.Height / 7900.0, volume.RatioY, 6);
-			Assert.Equal(volume.RatioX, ((ChartCtrl.ChartCtrl)chart.Controls.Cast<Control>().Single(c => c.Name == "ccCandle")).RatioX, 6);
+			var candle = (ChartCtrl.ChartCtrl)chart.Controls.Cast<Control>().Single(c => c.Name == "ccCandle");
+			Assert.Equal(volume.RatioX, candle.RatioX, 6);
+			// Averages marked -1 (not available) leave the price axis at the lowest price.
+			RectangleF prices = candle.DataClientRect;
+			Assert.InRange(prices.Y - prices.Height, 0, 961);
 		}
 	}
 
