@@ -610,13 +610,13 @@ Public Class BasisReport
             ' The deadline is in Timer seconds. With TimeOut 0 and Timer at 3600.5, the loop runs
             ' until 3610.5.
             If msinTimeOut = 0 Then
-                dblTimeOut = DateAndTime.Timer + 10
+                dblTimeOut = Timer + 10
             Else
-                dblTimeOut = DateAndTime.Timer + msinTimeOut
+                dblTimeOut = Timer + msinTimeOut
             End If
             ' The condition is checked before the first poll. After that, readyState is checked
             ' about every 100 ms until "complete" or the deadline.
-            Do While dblTimeOut >= DateAndTime.Timer
+            Do While dblTimeOut >= Timer
                 ' Pumps pending window messages, so other event handlers, including one that calls
                 ' ReportGet again, can run during this call.
                 Application.DoEvents()
@@ -681,6 +681,7 @@ Public Class BasisReport
         Dim lngPosition As Long
         Dim lngPositionEnd As Long
         Dim KeywordSelected As String
+        Dim strPositionKeywordSelected As String
         ' The bare label is a prefix of both other forms and would match them too, so the longer
         ' forms are tried first. "(連) " wins when both occur.
         If InStr(mlngStartHTML, mstrBodyHTML, KEYWORD2) <> 0 Then
@@ -689,14 +690,17 @@ Public Class BasisReport
             ' "<BR>".
             lngPosition = InStr(lngPosition, mstrBodyHTML, strPositionKeywordFrom2)
             KeywordSelected = "key2"
+            strPositionKeywordSelected = strPositionKeywordFrom2
         ElseIf InStr(mlngStartHTML, mstrBodyHTML, KEYWORD3) <> 0 Then
             lngPosition = InStr(mlngStartHTML, mstrBodyHTML, KEYWORD3)
             lngPosition = InStr(lngPosition, mstrBodyHTML, strPositionKeywordFrom3)
             KeywordSelected = "key3"
+            strPositionKeywordSelected = strPositionKeywordFrom3
         Else
             lngPosition = InStr(mlngStartHTML, mstrBodyHTML, KEYWORD)
             lngPosition = InStr(lngPosition, mstrBodyHTML, strPositionKeywordFrom)
             KeywordSelected = "key1"
+            strPositionKeywordSelected = strPositionKeywordFrom
         End If
         ' One end search serves all three forms. The first end marker after the chosen position
         ' bounds the value.
@@ -706,8 +710,8 @@ Public Class BasisReport
             Exit Function
         End If
 
-        If IsNumeric(Mid(mstrBodyHTML, lngPosition + Len(strPositionKeywordFrom), _
-                        lngPositionEnd - lngPosition - Len(strPositionKeywordFrom))) Then
+        If IsNumeric(Mid(mstrBodyHTML, lngPosition + Len(strPositionKeywordSelected), _
+                        lngPositionEnd - lngPosition - Len(strPositionKeywordSelected))) Then
             'ひとつに丸める。数字の場合(条件文の長いもの)
             If KeywordSelected = "key2" Then
                 ' The offset uses the full length of the chosen form's marker, 8 characters for

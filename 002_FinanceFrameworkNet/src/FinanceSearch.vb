@@ -120,13 +120,13 @@ Public Class FinanceSearch
 
         '取得完了まで待つ　
         If mdblTimeOut = 0 Then
-            dblTimer = DateAndTime.Timer + READY_TIME
+            dblTimer = Timer + READY_TIME
         Else
-            dblTimer = DateAndTime.Timer + mdblTimeOut
+            dblTimer = Timer + mdblTimeOut
         End If
         ' Polls every 100 ms. DoEvents keeps the message loop running while the page loads on
         ' this thread.
-        Do Until dblTimer < DateAndTime.Timer
+        Do Until dblTimer < Timer
             System.Windows.Forms.Application.DoEvents()
             If objResult.readyState = "complete" Then
                 booComplete = True

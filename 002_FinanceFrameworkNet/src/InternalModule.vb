@@ -60,13 +60,23 @@ Module InternalModule
     End Function
 
     'Long の開始位置を受ける InStr (Strings.InStr へ渡す)
+    '前の検索が見つけなかった開始位置 0 からは、何も見つからない (0)
     Public Function InStr(ByVal Start As Long, ByVal String1 As String, ByVal String2 As String) As Integer
+        If Start < 1 Then
+            Return 0
+        End If
         Return Strings.InStr(CInt(Start), String1, String2)
     End Function
 
     'このモジュールの InStr が隠す二引数の形
     Public Function InStr(ByVal String1 As String, ByVal String2 As String) As Integer
         Return Strings.InStr(String1, String2)
+    End Function
+
+    '午前0時で0に戻らない Timer (このモジュールが初めて使われてからの秒数)。待ち時間の期限に使う
+    Private ReadOnly mobjTimer As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+    Public Function Timer() As Double
+        Return mobjTimer.Elapsed.TotalSeconds
     End Function
 
 End Module

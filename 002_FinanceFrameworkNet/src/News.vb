@@ -66,7 +66,7 @@ Public Class News
     'ニュース取得
     Public Sub NewsGet(ByVal NewsType As String, ByVal NewsClass As String, ByVal NewsDate As Date)
         Dim booComplete As Boolean
-        ' The deadline is in seconds since midnight, held as a Single.
+        ' The deadline is in Timer seconds, held as a Single.
         Dim dblTimer As Single
         Dim objHTMLDoc As New HTMLDocument
         Dim objDoc As IHTMLDocument2 = objHTMLDoc
@@ -100,14 +100,15 @@ Public Class News
                 objResult = objDoc4.createDocumentFromUrl(gstrFncNewsURL(NewsType, NewsClass, NewsDate, lngi), vbNullString)
 
                 '通信が完了するまで待つ　
+                booComplete = False
                 If msinTimeOut = 0 Then
                     ' A TimeOut of 0 waits 10 seconds. This class does not read READY_TIME.
-                    dblTimer = DateAndTime.Timer + 10
+                    dblTimer = Timer + 10
                 Else
-                    dblTimer = CSng(DateAndTime.Timer + msinTimeOut)
+                    dblTimer = CSng(Timer + msinTimeOut)
                 End If
                 ' Polls every 100 ms, with DoEvents so the page can load on this thread.
-                Do Until dblTimer < DateAndTime.Timer
+                Do Until dblTimer < Timer
                     System.Windows.Forms.Application.DoEvents()
                     If objResult.readyState = "complete" Then
                         booComplete = True
@@ -146,8 +147,8 @@ Public Class News
                             End If
                         Case "p"
                             If CStr(strAllLink(lngIndex).href).StartsWith(strNameLink) And IsNothing(strAllLink(lngIndex).innerText) = False Then
-                                ' Each call resets ResultStatus, so for type "p" the final
-                                ' status reflects only the last detail page opened.
+                                ' ResultStatus turns True on the first photo found and
+                                ' stays True for type "p".
                                 Call PhotoDetailsGet(strAllLink(lngIndex).href, NewsDate)
                             End If
                     End Select
@@ -180,14 +181,15 @@ Public Class News
         Dim strHTML1 As String
         Dim strNameLink As String
         Dim lngi As Integer
+        Dim lngCount As Integer
 
         objDoc.write("<html></html>")
         objDoc.close()
 
         'ドキュメント初期化
-        mbooResultStatus = False
+        lngCount = marrPhotoLink.Count
 
-        ' A failure in here clears all three lists, including entries added from earlier
+        ' A failure in here drops only the entries this page added, and keeps those from earlier
         ' detail pages.
         Try
             '指定されたURLより通信し、HTMLドキュメントを取得する
@@ -195,11 +197,11 @@ Public Class News
 
             '通信が完了するまで待つ　
             If msinTimeOut = 0 Then
-                dblTimer = DateAndTime.Timer + 10
+                dblTimer = Timer + 10
             Else
-                dblTimer = CSng(DateAndTime.Timer + msinTimeOut)
+                dblTimer = CSng(Timer + msinTimeOut)
             End If
-            Do Until dblTimer < DateAndTime.Timer
+            Do Until dblTimer < Timer
                 System.Windows.Forms.Application.DoEvents()
                 If objResult.readyState = "complete" Then
                     booComplete = True
@@ -211,7 +213,7 @@ Public Class News
 
             '通信が完了しない場合
             If booComplete = False Then
-                ' On timeout nothing is added and ResultStatus stays False.
+                ' On timeout nothing is added and ResultStatus keeps its value.
                 objDoc4 = Nothing
                 objResult = Nothing
                 Exit Sub
@@ -236,10 +238,10 @@ Public Class News
 
         Catch err As Exception
             '取得失敗時
-            marrDetailsLink.Clear()
-            marrNewsText.Clear()
-            marrPhotoLink.Clear()
-            mbooResultStatus = False
+            marrDetailsLink.RemoveRange(lngCount, marrDetailsLink.Count - lngCount)
+            marrNewsText.RemoveRange(lngCount, marrNewsText.Count - lngCount)
+            marrPhotoLink.RemoveRange(lngCount, marrPhotoLink.Count - lngCount)
+            mbooResultStatus = (lngCount > 0)
         End Try
     End Sub
 

@@ -183,6 +183,7 @@ Public Class TimeList
 
         Dim lngCounter As Long
         Dim lngCounter2 As Long
+        Dim lngPageOffset As Long
 
         Dim strFromPosition As String
 
@@ -214,14 +215,14 @@ Public Class TimeList
         Try
             objMyHTMLDocument = objMyHTMLDocument4.createDocumentFromUrl(gstrFncTimeURL(mstrCode, mdatFromDate, mdatToDate, mstrUnit, 0), CStr(Nothing))
             If mdblTimeOut = 0 Then
-                dblPageTimeOut = DateAndTime.Timer + 10
+                dblPageTimeOut = Timer + 10
             Else
-                dblPageTimeOut = DateAndTime.Timer + mdblTimeOut
+                dblPageTimeOut = Timer + mdblTimeOut
             End If
 
             ' DoEvents lets MSHTML progress on this thread while polling every 100 ms. On timeout
             ' the lists keep their previous contents.
-            Do While dblPageTimeOut >= DateAndTime.Timer
+            Do While dblPageTimeOut >= Timer
                 Application.DoEvents()
                 If objMyHTMLDocument.readyState = "complete" Then
                     booPageFlg = True
@@ -272,18 +273,19 @@ Public Class TimeList
             lngCounter2 = 0
             booResultStatus = False
             Do While datFromDate >= mdatFromDate
-                ' A page holds 50 rows. lngCounter is a multiple of 50 here, so after 100 rows the
-                ' offset is 100.
+                ' A page holds 50 rows, split notices included, so the offset steps by 50: after
+                ' two pages it is 100.
                 If lngCounter2 >= 50 Then
+                    lngPageOffset = lngPageOffset + 50
                     objMyHTMLDocument = Nothing
-                    objMyHTMLDocument = objMyHTMLDocument4.createDocumentFromUrl(gstrFncTimeURL(mstrCode, mdatFromDate, mdatToDate, mstrUnit, Fix(lngCounter / 50) * 50), CStr(Nothing))
+                    objMyHTMLDocument = objMyHTMLDocument4.createDocumentFromUrl(gstrFncTimeURL(mstrCode, mdatFromDate, mdatToDate, mstrUnit, lngPageOffset), CStr(Nothing))
                     booPageFlg = False
                     If mdblTimeOut = 0 Then
-                        dblPageTimeOut = DateAndTime.Timer + 10
+                        dblPageTimeOut = Timer + 10
                     Else
-                        dblPageTimeOut = DateAndTime.Timer + mdblTimeOut
+                        dblPageTimeOut = Timer + mdblTimeOut
                     End If
-                    Do While dblPageTimeOut >= DateAndTime.Timer
+                    Do While dblPageTimeOut >= Timer
                         Application.DoEvents()
                         If objMyHTMLDocument.readyState = "complete" Then
                             booPageFlg = True
@@ -334,6 +336,7 @@ Public Class TimeList
                     If lngPageListCount <= lngFirstPageFromPosition + 100 And lngPageListCount <> 0 Then
                         booResultStatus = True
                         lngPageListCounter = lngPageListCount
+                        lngCounter2 = lngCounter2 + 1
                     Else
                         If mstrUnit = "m" Then
                             mdatListDate(lngCounter) = Year(datFromDate) & "/" & Month(datFromDate) & "/01"

@@ -187,7 +187,7 @@ def history_page(query):
     offset = int(query.get("y", "0"))
     digits = stock.get("decimals", 0)
     html = []
-    for label, prices, notice in history_rows(stock, first, last, query.get("g", "d"))[offset:offset + ROWS_PER_PAGE]:
+    for label, prices, notice in history_rows(stock, first, last, query.get("g", "d")):
         if notice:
             html.append("<TR bgcolor=#ffffff><TD><SMALL>%s</SMALL></TD><TD colspan=6 align=center><SMALL>%s</SMALL></TD></TR>" % (label, notice))
         open_, high, low, close, volume, adjusted = prices
@@ -199,7 +199,7 @@ def history_page(query):
     return page("%s - 時系列" % stock["name"],
                 "<B>%s</B><TABLE><TR><TD>株価時系列データ</TD></TR></TABLE><TABLE>"
                 "<TR><TH>日付</TH><TH>始値</TH><TH>高値</TH><TH>安値</TH><TH>終値</TH><TH>出来高</TH><TH>調整後終値*</TH></TR>"
-                "%s</TABLE>" % (stock["name"], "".join(html)))
+                "%s</TABLE>" % (stock["name"], "".join(html[offset:offset + ROWS_PER_PAGE])))
 
 
 def class_news(news_class, photo_only):

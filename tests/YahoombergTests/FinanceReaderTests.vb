@@ -37,18 +37,29 @@ Public Class FinanceReaderTests
         Assert.Equal(objReport.TorihikiNe - objReport.ZenOwari, objReport.ZenHiNe)
         Assert.Equal(5800000000D, objReport.Hakkzumi)
         Assert.Equal("---", objReport.UriKehai)
-        Assert.Equal("8.86", objReport.OneKabuHaito)
+        Assert.Equal(Of Object)(8.86D, objReport.OneKabuHaito)
         Assert.Equal("2026/3/01", objReport.Kessan)
         Assert.Equal(100D, objReport.TangenKabu)
 
         objReport.FinanceCode = "7203.t"
         objReport.ReportGet()
-        Assert.Equal("75.00", objReport.OneKabuHaito)
+        Assert.Equal(Of Object)(75D, objReport.OneKabuHaito)
 
         objReport.FinanceCode = "6758.t"
         objReport.ReportGet()
         Assert.Equal(Of Object)(20D, objReport.OneKabuHaito)
         Assert.Equal("---", objReport.TyouseiOneKabueki)
+    End Sub
+
+    <Fact>
+    Public Sub BasisReportGivesDashesForLabelsMissingFromThePage()
+        Dim objReport As New BasisReport
+        Dim enmFlags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(BasisReport).GetField("mstrBodyHTML", enmFlags).SetValue(objReport, "<HTML><BODY>現在の日時：12月15日 9時00分</BODY></HTML>")
+        GetType(BasisReport).GetField("mlngStartHTML", enmFlags).SetValue(objReport, 1L)
+        Assert.Equal("---", objReport.TorihikiNe)
+        Assert.Equal("---", objReport.ZenHiR)
+        Assert.Equal("---", objReport.OneKabuHaito)
     End Sub
 
     <Fact>
@@ -87,17 +98,20 @@ Public Class FinanceReaderTests
     <Fact>
     Public Sub TimeListPagesPastFiftyRows()
         Dim datFrom As Date = Today.AddDays(-120)
-        Dim objList As TimeList = History("6758.t", datFrom, "d")
         Dim intWeekdays As Integer = 0
         Dim datDay As Date = datFrom
         Do While datDay <= Today
             If datDay.DayOfWeek <> DayOfWeek.Saturday And datDay.DayOfWeek <> DayOfWeek.Sunday Then intWeekdays += 1
             datDay = datDay.AddDays(1)
         Loop
-        Assert.True(objList.ResultStatus)
-        Assert.Equal(intWeekdays, objList.ListCount)
-        Assert.True(objList.ListDate(objList.ListCount - 1) >= datFrom)
-        Assert.NotEqual(objList.ListDate(49), objList.ListDate(50))
+        ' 7203.t's first page holds a split notice, which takes one of its 50 rows.
+        For Each strCode As String In {"6758.t", "7203.t"}
+            Dim objList As TimeList = History(strCode, datFrom, "d")
+            Assert.True(objList.ResultStatus)
+            Assert.Equal(intWeekdays, objList.ListCount)
+            Assert.True(objList.ListDate(objList.ListCount - 1) >= datFrom)
+            Assert.NotEqual(objList.ListDate(49), objList.ListDate(50))
+        Next
     End Sub
 
     <Fact>
@@ -187,6 +201,12 @@ Public Class FinanceReaderTests
         Assert.EndsWith("-bus", objNews.DetailsLink(0))
         Assert.Equal("新型電気自動車を発表 - 発表会の様子", objNews.NewsText(0))
         Assert.Equal("大型商業施設が開業 - 開業初日の入り口", objNews.NewsText(1))
+
+        ' An article without a photo, opened last, leaves the photos found before it and the status.
+        GetType(News).GetMethod("PhotoDetailsGet", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objNews, _
+            New Object() {"http://headlines.yahoo.co.jp/hl?a=" & Format(Today, "yyyyMMdd") & "-00000008-fsv-bus", Today})
+        Assert.True(objNews.ResultStatus)
+        Assert.Equal(2, objNews.PhotoLink.Count)
     End Sub
 
 End Class
