@@ -339,6 +339,8 @@ SkipLoop:
                         typM_FinanceTimeList = M_FinanceTimeList(typM_RegistryRead.strFinanceCode2(lngK), DateAdd(DateInterval.Day _
                             , -1 * typM_RegistryRead.lngTerm, Today), Today)
                         If typM_FinanceTimeList.booStatus = True Then
+                            '金融Code
+                            .arlCharFinanceCode.Add(typM_RegistryRead.strFinanceCode2(lngK))
                             .arlListDate(lngI) = typM_FinanceTimeList.arlListDate
                             '高値
                             .arlTakaNe(lngI) = typM_FinanceTimeList.arlTakaNe
@@ -787,8 +789,6 @@ SkipLoop2:
         End With
 
         C_ConfigSet = M_RegistryWrite(typArg)
-
-        C_ConfigSet = True
 
     End Function
 

@@ -369,6 +369,7 @@ Public Class FormConfig
 		Else
 			' On failure the controls keep their designer defaults and the selection lists stay
 			' empty.
+			formWait.Close()
 			Exit Sub
 		End If
 

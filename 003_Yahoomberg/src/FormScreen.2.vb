@@ -55,6 +55,8 @@ Partial Public Class FormScreen
         If mtypScreenSettingGet.booStatus = True Then
             '次工程へ
         Else
+            frmWait.Close()
+            ScreenInformationUpdateEnd()
             Me.Close()
             Exit Sub
         End If

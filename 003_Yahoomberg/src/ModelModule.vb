@@ -38,9 +38,8 @@ Module ModelModule
         Dim mocWindow As Microsoft.Win32.RegistryKey
 
         ' CreateSubKey opens the key if it exists and creates it otherwise, so the first save
-        ' needs no separate setup. The parent key is created before the application subkey.
-        mocWindow = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Telroro")
-        mocWindow = mocWindow.CreateSubKey("Yahoomberg")
+        ' needs no separate setup. The parent key is created with the application subkey.
+        mocWindow = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Telroro\Yahoomberg")
 
         ' The enum is saved as its Integer value, so it is stored as a DWORD. M_WindowStatusRead
         ' converts it back implicitly.
@@ -83,8 +82,7 @@ Module ModelModule
 
         ' Reading also creates the key when it is missing, so a first run reads an empty key and
         ' gets every default.
-        mocWindow = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Telroro")
-        mocWindow = mocWindow.CreateSubKey("Yahoomberg")
+        mocWindow = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Telroro\Yahoomberg")
 
         mtypWindow = New TypeM_WindowStatusRead
 
@@ -332,8 +330,7 @@ Module ModelModule
         Dim mstrFinanceArray2() As String
         Dim i As Long
 
-        mocRegistry = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Telroro")
-        mocRegistry = mocRegistry.CreateSubKey("Yahoomberg")
+        mocRegistry = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Telroro\Yahoomberg")
 
         ' strFinanceCode1 must not be Nothing, because .Count would throw. An empty list is saved
         ' as "" so M_RegistryRead applies its default code.
@@ -445,6 +442,8 @@ Module ModelModule
 
         mocRegistry.Close()
 
+        Return True
+
     End Function
 
 #End Region
@@ -541,8 +540,7 @@ Module ModelModule
 
         ' Reading creates the key when it is missing, so a first run falls through to the defaults
         ' below.
-        mocRegistry = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Telroro")
-        mocRegistry = mocRegistry.CreateSubKey("Yahoomberg")
+        mocRegistry = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Telroro\Yahoomberg")
 
         'レジストリが存在しない場合
         If mocRegistry Is Nothing Then

@@ -60,7 +60,7 @@ Public Class ProgramModuleTests
         typWrite.lngSpeed1 = 3
         typWrite.lngSpeed2 = 7
         typWrite.lngTerm = 180
-        M_RegistryWrite(typWrite)
+        Assert.True(M_RegistryWrite(typWrite))
         typRead = M_RegistryRead()
         Assert.Equal(typWrite.strFinanceCode1, typRead.strFinanceCode1)
         Assert.Equal(typWrite.strFinanceCode2, typRead.strFinanceCode2)
@@ -141,6 +141,7 @@ Public Class ProgramModuleTests
         Assert.Equal(M_FinanceTimeList("7203.t", Today.AddDays(-30), Today).arlOwariNe, typSetting.arlOwariNe(1))
         Assert.Equal(M_FinanceTimeList("6758.t", Today.AddDays(-30), Today).arlOwariNe, typSetting.arlOwariNe(2))
         Assert.Equal(typSetting.arlOwariNe(2).Count, typSetting.arlListDate(2).Count)
+        Assert.Equal(New ArrayList From {"4689.t", "7203.t", "6758.t"}, typSetting.arlCharFinanceCode)
     End Sub
 
     <Fact>
