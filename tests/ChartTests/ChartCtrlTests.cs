@@ -85,7 +85,8 @@ public class ChartCtrlTests
 			chart.FillPie(Color.Red, new ChartRect(0, 0, 20, 20), 0, 360);
 			chart.EndDrawing();
 			Assert.Equal(Color.Red.ToArgb(), bitmap.GetPixel(10, 90).ToArgb());
-			Assert.Equal(Color.White.ToArgb(), bitmap.GetPixel(10, 10).ToArgb());
+			// Below the copyright line that EndDrawing writes across the top.
+			Assert.Equal(Color.White.ToArgb(), bitmap.GetPixel(10, 16).ToArgb());
 		}
 	}
 
