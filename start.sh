@@ -9,4 +9,4 @@ python3 stubs/finance-server/server.py "$port" &
 server=$!
 trap 'kill $server 2>/dev/null' EXIT
 sleep 1
-http_proxy=http://127.0.0.1:$port mono 003_Yahoomberg/src/bin/Debug/net48/Yahoomberg.exe
+http_proxy=http://127.0.0.1:$port mono src/Yahoomberg/bin/Debug/net48/Yahoomberg.exe
