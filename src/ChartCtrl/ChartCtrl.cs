@@ -33,7 +33,7 @@ namespace ChartCtrl
 		private bool crossLineCursorActive = false;				// カーソル線を有効にする場合true
 		private bool rightMouseMenuEnabled = true;				// 右クリックメニューを有効にする場合true
 		private bool crossLineCursorEnabled = true;				// カーソル線を作る場合true
-		private bool ContextMenueTipClosedEvent = false;		// ContextMenuStrip クリックでToopTip Showを抑制する
+		private bool contextMenuClosedByClick = false;		// ContextMenuStrip クリックでToopTip Showを抑制する
 
 		#region 作図領域
 		private double client_width;	// コントロール幅
@@ -100,8 +100,7 @@ namespace ChartCtrl
 
 		public Bitmap GetTestBmp()
 		{
-			Bitmap bitmap = new Bitmap(typeof(ChartCtrl), "ChartBmp.bmp");
-			return bitmap;
+			return new Bitmap(typeof(ChartCtrl), "ChartBmp.bmp");
 		}
 
 		#region 作図命令
@@ -815,7 +814,7 @@ namespace ChartCtrl
 			double cos_a = Math.Cos(a);
 			// The translation terms keep (X, Y) fixed under the rotation: x' = X + chart_x and y'
 			// = Y + chart_y.
-			return new System.Drawing.Drawing2D.Matrix((float)cos_a, (float)sin_a, (float)-sin_a, (float)cos_a, (float)X - (float)(cos_a * X - sin_a * Y) + chart_x, (float)Y - (float)(sin_a * X + cos_a * Y) + chart_y);
+			return new System.Drawing.Drawing2D.Matrix((float)cos_a, (float)sin_a, (float)-sin_a, (float)cos_a, X - (float)(cos_a * X - sin_a * Y) + chart_x, Y - (float)(sin_a * X + cos_a * Y) + chart_y);
 		}
 
 		public void SetClip(ChartRect rect)
@@ -1362,7 +1361,7 @@ namespace ChartCtrl
 		{
 			// The flag lets the left click that closed the menu be ignored instead of starting the
 			// cursor. A menu closed by a key, an item or another window takes no click from here.
-			ContextMenueTipClosedEvent = (e.CloseReason == ToolStripDropDownCloseReason.AppClicked);
+			contextMenuClosedByClick = (e.CloseReason == ToolStripDropDownCloseReason.AppClicked);
 		}
 		#endregion
 
@@ -1401,9 +1400,9 @@ namespace ChartCtrl
 			if (e.Button == MouseButtons.Left)
 			{
 				// This consumes the one click that closed the context menu.
-				if (ContextMenueTipClosedEvent)
+				if (contextMenuClosedByClick)
 				{
-					ContextMenueTipClosedEvent = false;
+					contextMenuClosedByClick = false;
 					return;
 				}
 				crossLineCursorActive = true;
@@ -1568,8 +1567,8 @@ namespace ChartCtrl
 			this.minY = minY;
 			this.maxY = maxY;
 
-			x_ratio = chart_width / ((double)maxX - (double)minX);
-			y_ratio = chart_height / ((double)maxY - (double)minY);
+			x_ratio = chart_width / (maxX - minX);
+			y_ratio = chart_height / (maxY - minY);
 
 			// The tooltip's decimal places follow pixels per data unit, so a finer scale shows
 			// more digits.
@@ -1580,15 +1579,15 @@ namespace ChartCtrl
 			matrix_base = new System.Drawing.Drawing2D.Matrix(
 				1f, 0f,
 				0f, -1f,
-				(float)(chart_x),
-				(float)(chart_height + chart_y));
+				chart_x,
+				chart_height + chart_y);
 
 			// draw image
 			matrix_image = new System.Drawing.Drawing2D.Matrix(
 				1f, 0f,
 				0f, 1f,
-				(float)(chart_x),
-				(float)(chart_y));
+				chart_x,
+				chart_y);
 
 			// DataAreaからワールド座標系への変換
 			matrix_DataToWorld = new System.Drawing.Drawing2D.Matrix(
@@ -1727,8 +1726,7 @@ namespace ChartCtrl
 		{
 			// This is relative to the chart origin. matrix_base or matrix_image adds chart_x.
 			// Example: minX 0, x_ratio 4 and x 25 give 100.
-			float v = (float)((x - minX) * x_ratio);
-			return v;
+			return (float)((x - minX) * x_ratio);
 		}
 
 		/// <summary>
@@ -1739,8 +1737,7 @@ namespace ChartCtrl
 		private float WorldY(double y)
 		{
 			// Y grows upward here, and matrix_base flips it onto the screen.
-			float v = (float)((y - minY) * y_ratio);
-			return v;
+			return (float)((y - minY) * y_ratio);
 		}
 		/// <summary>
 		/// Y値->デバイス座標変換 with 系統反転
@@ -1751,8 +1748,7 @@ namespace ChartCtrl
 		{
 			// Y is flipped here instead of by a matrix, so images and text drawn with matrix_image
 			// stay upright. Example: chart_height 200, minY 0, y_ratio 2 and y 10 give 180.
-			float v = (float)(chart_height - (y - minY) * y_ratio);
-			return v;
+			return (float)(chart_height - (y - minY) * y_ratio);
 		}
 
 		/// <summary>
@@ -1916,7 +1912,7 @@ namespace ChartCtrl
 			// This is the inverse of WorldX plus the chart offset, and it works on raw client
 			// pixels from mouse events. Example: chart_x 50, x_ratio 4, minX 0 and pixel 150 give
 			// 25.
-			return ((double)x - (double)chart_x) / x_ratio + minX;
+			return ((double)x - chart_x) / x_ratio + minX;
 
 		}
 
@@ -1929,15 +1925,14 @@ namespace ChartCtrl
 		{
 			// This undoes the Y flip of matrix_base. Example: chart_y 10, chart_height 200,
 			// y_ratio 2, minY 0 and pixel 190 give 10.
-			return -((double)y - (double)chart_height - (double)chart_y) / y_ratio + minY;
+			return -((double)y - chart_height - chart_y) / y_ratio + minY;
 		}
 
 		private RectangleF RectToDataFrame(RectangleF rect)
 		{
 			// Width and height are only scaled, not flipped, so the result's Y is the data value
 			// at the rectangle's top pixel edge.
-			RectangleF dfrect = new RectangleF((float)DataX(rect.X), (float)DataY(rect.Y), (float)DataWidth(rect.Width), (float)DataHeight(rect.Height));
-			return dfrect;
+			return new RectangleF((float)DataX(rect.X), (float)DataY(rect.Y), DataWidth(rect.Width), DataHeight(rect.Height));
 		}
 		#endregion
 

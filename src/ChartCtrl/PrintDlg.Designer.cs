@@ -209,7 +209,7 @@ namespace ChartCtrl
             this.PrintToolStripMenuItem.Name = "PrintToolStripMenuItem";
             this.PrintToolStripMenuItem.Size = new System.Drawing.Size(41, 20);
             this.PrintToolStripMenuItem.Text = "印刷";
-            this.PrintToolStripMenuItem.Click += new System.EventHandler(this.PrintToolStripMenuItem_Click_1);
+            this.PrintToolStripMenuItem.Click += new System.EventHandler(this.PrintToolStripMenuItem_Click);
             // 
             // PrintDlg
             // 

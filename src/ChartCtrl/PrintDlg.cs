@@ -65,7 +65,7 @@ namespace ChartCtrl
 			InitializeComponent();
 		}
 
-		private void PrintToolStripMenuItem_Click_1(object sender, EventArgs e)
+		private void PrintToolStripMenuItem_Click(object sender, EventArgs e)
 		{
 			// 余白は自分で管理する
 			printDocument.OriginAtMargins = false;
@@ -187,29 +187,28 @@ namespace ChartCtrl
 
 		private void ReDraw()
 		{
-			// PaperSize Width and Height are in hundredths of an inch, not millimetres, despite
-			// the variable names.
-			double current_paper_width_mm = 0;
-			double current_paper_height_mm = 0;
+			// PaperSize Width and Height are in hundredths of an inch.
+			double current_paper_width = 0;
+			double current_paper_height = 0;
 			if (printDocument.DefaultPageSettings.Landscape)
 			{
 				// 横方向
-				current_paper_width_mm = printDocument.DefaultPageSettings.PaperSize.Height;
-				current_paper_height_mm = printDocument.DefaultPageSettings.PaperSize.Width;
+				current_paper_width = printDocument.DefaultPageSettings.PaperSize.Height;
+				current_paper_height = printDocument.DefaultPageSettings.PaperSize.Width;
 			}
 			else
 			{
 				// 縦方向
-				current_paper_width_mm = printDocument.DefaultPageSettings.PaperSize.Width;
-				current_paper_height_mm = printDocument.DefaultPageSettings.PaperSize.Height;
+				current_paper_width = printDocument.DefaultPageSettings.PaperSize.Width;
+				current_paper_height = printDocument.DefaultPageSettings.PaperSize.Height;
 			}
 
-			double paper_ratio = current_paper_width_mm / current_paper_height_mm;
-			double nazo_ratio =  (double)pictureBox1.ClientSize.Width / (double)pictureBox1.ClientSize.Height;
+			double paper_ratio = current_paper_width / current_paper_height;
+			double box_ratio = (double)pictureBox1.ClientSize.Width / pictureBox1.ClientSize.Height;
 
 			// A paper narrower than the box is limited by height, otherwise by width, so the whole
 			// page always fits the preview.
-			if (paper_ratio < nazo_ratio)
+			if (paper_ratio < box_ratio)
 			{
 				// 縦を基準に書くサイズを決める→縦で外周2画素分引くのはパス
 				paper_rect.Height = pictureBox1.ClientSize.Height;
@@ -230,8 +229,8 @@ namespace ChartCtrl
 
 			// pictureBox中での用紙サイズに相当するDPIを計算
 			// 用紙サイズ(mm)を用紙サイズ(pixel)で割って25.4をかける
-			dpiy = (paper_rect.Height * 100) / current_paper_height_mm;
-			dpix = (paper_rect.Width * 100) / current_paper_width_mm;
+			dpiy = (paper_rect.Height * 100) / current_paper_height;
+			dpix = (paper_rect.Width * 100) / current_paper_width;
 
 
 			if (printDocument.DefaultPageSettings.Landscape)
@@ -295,8 +294,8 @@ namespace ChartCtrl
 			image_rect.Y = 0;
 			// Bounds divided by the metafile's own DPI gives inches; multiplying by the preview
 			// DPI turns that into preview pixels.
-			image_rect.Width = (int)((double)metafileHeader.Bounds.Width / (double)metafileHeader.DpiX * dpix);
-			image_rect.Height = (int)((double)metafileHeader.Bounds.Height / (double)metafileHeader.DpiY * dpiy);
+			image_rect.Width = (int)((double)metafileHeader.Bounds.Width / metafileHeader.DpiX * dpix);
+			image_rect.Height = (int)((double)metafileHeader.Bounds.Height / metafileHeader.DpiY * dpiy);
 		}
 		private void Draw(Graphics g)
 		{
