@@ -73,8 +73,7 @@ namespace CandleChart {
 
         // プロパティ欄に表示するプロパティ一覧
         public override PropertyDescriptorCollection GetProperties(ITypeDescriptorContext context, object value, Attribute[] attributes) {
-            PropertyDescriptorCollection pdc = TypeDescriptor.GetProperties(value,attributes,true);
-            return pdc;
+            return TypeDescriptor.GetProperties(value,attributes,true);
         }
     }
     #endregion

@@ -243,24 +243,24 @@ namespace CandleChart {
         /// <param name="day_interval"></param>
         private void DrawCandle(KabukaData[] kds, int days, int day_interval) {
             // 最高値と最安値の抽出
-            int hans = int.MinValue;
+            int highs = int.MinValue;
             // The range covers the averages as well as each day's extremes, so the moving-average
             // lines stay inside the plotted area. A negative average marks one not available and
             // does not lower the range.
             int lows = int.MaxValue;
             // Reads kds[0] to kds[days - 1], so kds must hold at least days entries.
             for (int i = 0; i < days; i++) {
-                if (hans < kds[i].takane) {
-                    hans = kds[i].takane;
+                if (highs < kds[i].takane) {
+                    highs = kds[i].takane;
                 }
-                if (hans < kds[i].ave5) {
-                    hans = (int)kds[i].ave5;
+                if (highs < kds[i].ave5) {
+                    highs = (int)kds[i].ave5;
                 }
-                if (hans < kds[i].ave25) {
-                    hans = (int)kds[i].ave25;
+                if (highs < kds[i].ave25) {
+                    highs = (int)kds[i].ave25;
                 }
-                if (hans < kds[i].ave75) {
-                    hans = (int)kds[i].ave75;
+                if (highs < kds[i].ave75) {
+                    highs = (int)kds[i].ave75;
                 }
                 if (lows > kds[i].yasune) {
                     lows = kds[i].yasune;
@@ -281,7 +281,7 @@ namespace CandleChart {
             // Reserves four and a half character heights at the bottom for the date labels, which
             // are drawn rotated by -90 degrees.
             int tmYPix = (int)(em.Height * 4.5f);
-            string t = hans.ToString("#,##0");
+            string t = highs.ToString("#,##0");
             // The label column is sized from the digit count of the highest price, e.g. "12,345"
             // is 6 characters, giving em.Width * 4.
             PriceWidth = (int)(em.Width * ((t.Length + 2f) / 2f));
@@ -297,7 +297,7 @@ namespace CandleChart {
             // first entry, so no candle sits on the left edge.
             ccCandle.BeginDrawing(allocArea,
                 0, days + 1,    //X軸左は0開始にしたいが、PriceWidth足す関係上+1する
-                lows,MaxAdjust(lows,hans));
+                lows,MaxAdjust(lows,highs));
 
             // 座標軸描画
             ccCandle.Axis(axisPen, 0, lows, day_interval, 0, 3);
@@ -318,11 +318,11 @@ namespace CandleChart {
 
             // 価格を描画
             ccCandle.DrawString(AlignString.Center,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,lows,lows.ToString("#,##0"));
-            ccCandle.DrawString(AlignString.Center,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,hans,hans.ToString("#,##0"));
-            ccCandle.DrawLine(gp,0,hans,days + 1,hans);
+            ccCandle.DrawString(AlignString.Center,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,highs,highs.ToString("#,##0"));
+            ccCandle.DrawLine(gp,0,highs,days + 1,highs);
 
             // 価格補助線の描画
-            int[] scales = PriceScales(lows,hans);
+            int[] scales = PriceScales(lows,highs);
             foreach (int v in scales) {
                 ccCandle.DrawString(AlignString.Center,TextColor,FontFamily.GenericSansSerif,emSize,FontStyle.Bold,0,v,v.ToString("#,##0"));
                 ccCandle.DrawLine(gp, 0, v, days + 1, v);
@@ -407,7 +407,7 @@ namespace CandleChart {
                                     ccVolume.Width - PriceWidth, 
                                     ccVolume.Height);
 
-            ccVolume.BeginDrawing((RectangleF)allocArea,
+            ccVolume.BeginDrawing(allocArea,
                 0, days + 1, 0, max );
 
             // Vol
@@ -529,33 +529,33 @@ namespace CandleChart {
             int x = min / lp * lp;
 
             // 最初の線間隔。(ピッチは超えるが、直下値になる)
-            int temp = lp;
+            int spacing = lp;
             // Chooses the smallest multiple of the pitch for which five steps from x reach max,
             // which keeps the number of lines to about five. For example, min 1234 and max 1500
             // with pitch 1 give a spacing of 54.
             while(true) {
-                if(x + temp * 5 >= max) {
+                if(x + spacing * 5 >= max) {
                     break;
                 }
-                temp += lp;
+                spacing += lp;
             }
 
             // 表示の目盛り開始地点
-            int gowsXpos = x + temp;
+            int scalePos = x + spacing;
             // 目盛り開始地点が最小値から線間隔の半分以内の位置だったら、１つあとにずらす
-            if (gowsXpos - min < temp / 2) {
-                gowsXpos += temp;
+            if (scalePos - min < spacing / 2) {
+                scalePos += spacing;
             }
 
             // 最大値はあまり数が少ないと表示がさみしくなるので番外にしておく
             List<int> ords = new List<int>();
             while(true) {
                 // 表示する目盛り数を決める（最大値から線間隔の半分以内に目盛りを打つときは、打たない)
-                if (gowsXpos > max - temp / 2) {
+                if (scalePos > max - spacing / 2) {
                     break;
                 }
-                ords.Add(gowsXpos);
-                gowsXpos += temp;
+                ords.Add(scalePos);
+                scalePos += spacing;
             }
 
             return ords.ToArray();
