@@ -38,7 +38,7 @@ Public Class BasicService
 
     Public ReadOnly Property FrameworkVersion() As String
         Get
-            Return "1.1.0"
+            Return Framework_Version
         End Get
     End Property
 

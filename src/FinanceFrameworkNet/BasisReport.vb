@@ -28,7 +28,7 @@ Public Class BasisReport
         End Get
     End Property
     ''' <summary>
-    ''' Seconds to wait for the page, kept as Single. A value of 0 means the 10-second default. A
+    ''' Seconds to wait for the page, kept as Single. A value of 0 means the READY_TIME default. A
     ''' negative value puts the deadline in the past, so no poll happens and ReportGet fails.
     ''' </summary>
     Property TimeOut() As Double
@@ -580,7 +580,7 @@ Public Class BasisReport
         Dim objhtmldocument As Object
         Dim objhtmldocument2 As IHTMLDocument2
         Dim objhtmldocument4 As IHTMLDocument4
-        Dim objhtmldocument2HITTI As IHTMLDocument2
+        Dim objhtmldocument2Result As IHTMLDocument2
         Dim dblTimeOut As Single
         Dim booReadyStateComplete As Boolean
         Dim objHtmlException As Exception
@@ -605,12 +605,12 @@ Public Class BasisReport
         End With
 
         Try
-            objhtmldocument2HITTI = objhtmldocument4.createDocumentFromUrl( _
+            objhtmldocument2Result = objhtmldocument4.createDocumentFromUrl( _
             gstrFncBasisURL(mstrCode), Nothing)
             ' The deadline is in Timer seconds. With TimeOut 0 and Timer at 3600.5, the loop runs
             ' until 3610.5.
             If msinTimeOut = 0 Then
-                dblTimeOut = Timer + 10
+                dblTimeOut = Timer + READY_TIME
             Else
                 dblTimeOut = Timer + msinTimeOut
             End If
@@ -620,7 +620,7 @@ Public Class BasisReport
                 ' Pumps pending window messages, so other event handlers, including one that calls
                 ' ReportGet again, can run during this call.
                 Application.DoEvents()
-                If objhtmldocument2HITTI.readyState = "complete" Then
+                If objhtmldocument2Result.readyState = "complete" Then
                     booReadyStateComplete = True
                     Exit Do
                 Else
@@ -630,12 +630,12 @@ Public Class BasisReport
             If booReadyStateComplete = False Then
                 mbooResultStatus = False
                 objhtmldocument4 = Nothing
-                objhtmldocument2HITTI = Nothing
+                objhtmldocument2Result = Nothing
                 Exit Sub
             End If
             ' Read only after readyState is "complete". documentElement is reached through late
             ' binding on the returned document.
-            mstrBodyHTML = CObj(objhtmldocument2HITTI).documentElement.outerHTML
+            mstrBodyHTML = CObj(objhtmldocument2Result).documentElement.outerHTML
 
             'NetではhtmlのRead完了を待ってから判定
             mlngStartHTML = InStr(1, mstrBodyHTML, STARTHTML_KEYWORD)
@@ -643,7 +643,7 @@ Public Class BasisReport
             ' stays 0.
             If mlngStartHTML = 0 Then
                 objhtmldocument4 = Nothing
-                objhtmldocument2HITTI = Nothing
+                objhtmldocument2Result = Nothing
                 mbooResultStatus = False
                 Exit Sub
             End If
@@ -660,9 +660,7 @@ Public Class BasisReport
     ''' </summary>
     Private Function mvalFncDataGet(ByVal strReturn As String)
         If IsNumeric(strReturn) Then
-            Dim decTemp As Decimal
-            decTemp = CDec(strReturn)
-            mvalFncDataGet = decTemp
+            mvalFncDataGet = CDec(strReturn)
         Else
             mvalFncDataGet = strReturn
         End If

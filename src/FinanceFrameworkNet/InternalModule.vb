@@ -37,13 +37,10 @@ Module InternalModule
     'EUC-JPでのURLエンコード
     Private Function mstrFncEncodeURLEUC(ByRef strSource As String) As String
         Dim objEncode As System.Text.Encoding
-        Dim strReturn As String
 
         ' Encoded from EUC-JP bytes, not UTF-8. UrlEncode also turns spaces into "+".
         objEncode = System.Text.Encoding.GetEncoding("euc-jp")
-        strReturn = Web.HttpUtility.UrlEncode(strSource, objEncode)
-
-        Return strReturn
+        Return Web.HttpUtility.UrlEncode(strSource, objEncode)
     End Function
 
     'コードのチェック

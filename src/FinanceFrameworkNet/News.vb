@@ -102,8 +102,7 @@ Public Class News
                 '通信が完了するまで待つ　
                 booComplete = False
                 If msinTimeOut = 0 Then
-                    ' A TimeOut of 0 waits 10 seconds. This class does not read READY_TIME.
-                    dblTimer = Timer + 10
+                    dblTimer = Timer + READY_TIME
                 Else
                     dblTimer = CSng(Timer + msinTimeOut)
                 End If
@@ -197,7 +196,7 @@ Public Class News
 
             '通信が完了するまで待つ　
             If msinTimeOut = 0 Then
-                dblTimer = Timer + 10
+                dblTimer = Timer + READY_TIME
             Else
                 dblTimer = CSng(Timer + msinTimeOut)
             End If

@@ -38,7 +38,7 @@ Public Class TimeList
 
     Private mbooResultStatus As Boolean
     ''' <summary>
-    ''' Seconds allowed per page load. 0 means 10 seconds.
+    ''' Seconds allowed per page load. 0 means READY_TIME seconds.
     ''' </summary>
     Private mdblTimeOut As Double
 
@@ -158,9 +158,9 @@ Public Class TimeList
 
         Dim booPageFlg As Boolean
         Dim dblPageTimeOut As Double
-        Dim booResultStatus As Boolean
-        Dim lngPageListCounter As Long
-        Dim lngPageListCount As Long
+        Dim booSplitNotice As Boolean
+        Dim lngResumePosition As Long
+        Dim lngSplitPosition As Long
         Dim lngFirstPageFromPosition As Long
         Dim lngFirstPageToPosition As Long
         Dim datFromDate As Date
@@ -200,7 +200,7 @@ Public Class TimeList
         Dim strTyoseiOwariNeFromKeyword As String
         Dim strTyoseiOwariNeToKeyword As String
 
-        Dim strPage2KeywordFirstTyoseiKandou As String
+        Dim strSplitKeyword As String
 
         ' An empty document is written and closed so its IHTMLDocument4 can create the documents
         ' loaded from URLs. Every page load reuses this same factory.
@@ -215,7 +215,7 @@ Public Class TimeList
         Try
             objMyHTMLDocument = objMyHTMLDocument4.createDocumentFromUrl(gstrFncTimeURL(mstrCode, mdatFromDate, mdatToDate, mstrUnit, 0), CStr(Nothing))
             If mdblTimeOut = 0 Then
-                dblPageTimeOut = Timer + 10
+                dblPageTimeOut = Timer + READY_TIME
             Else
                 dblPageTimeOut = Timer + mdblTimeOut
             End If
@@ -254,7 +254,7 @@ Public Class TimeList
             strTyoseiOwariNeFromKeyword = "<SMALL>"
             strTyoseiOwariNeToKeyword = "</SMALL>"
 
-            strPage2KeywordFirstTyoseiKandou = "分割:"
+            strSplitKeyword = "分割:"
 
             ' This is an upper bound of one row per calendar day, and index 0 counts as a slot.
             ' For example, 1 Jan to 10 Jan gives 9, which is 10 slots.
@@ -271,7 +271,7 @@ Public Class TimeList
             datFromDate = mdatToDate
             lngCounter = 0
             lngCounter2 = 0
-            booResultStatus = False
+            booSplitNotice = False
             Do While datFromDate >= mdatFromDate
                 ' A page holds 50 rows, split notices included, so the offset steps by 50: after
                 ' two pages it is 100.
@@ -281,7 +281,7 @@ Public Class TimeList
                     objMyHTMLDocument = objMyHTMLDocument4.createDocumentFromUrl(gstrFncTimeURL(mstrCode, mdatFromDate, mdatToDate, mstrUnit, lngPageOffset), CStr(Nothing))
                     booPageFlg = False
                     If mdblTimeOut = 0 Then
-                        dblPageTimeOut = Timer + 10
+                        dblPageTimeOut = Timer + READY_TIME
                     Else
                         dblPageTimeOut = Timer + mdblTimeOut
                     End If
@@ -321,21 +321,21 @@ Public Class TimeList
 
                 ' A flag set here means the last match for this same date was a split notice. The
                 ' search resumes at that notice to reach the real price row further on.
-                If booResultStatus = True Then
-                    lngFirstPageFromPosition = InStr(lngPageListCounter, mstrBodyHTML, strFromPosition)
-                    booResultStatus = False
+                If booSplitNotice = True Then
+                    lngFirstPageFromPosition = InStr(lngResumePosition, mstrBodyHTML, strFromPosition)
+                    booSplitNotice = False
                 Else
                     lngFirstPageFromPosition = InStr(mlngStartHTML, mstrBodyHTML, strFromPosition)
                 End If
 
                 If lngFirstPageFromPosition <> 0 Then
-                    lngPageListCount = InStr(lngFirstPageFromPosition, mstrBodyHTML, strPage2KeywordFirstTyoseiKandou)
+                    lngSplitPosition = InStr(lngFirstPageFromPosition, mstrBodyHTML, strSplitKeyword)
                     ' A split marker within 100 characters of the date means this is a notice row,
                     ' not prices. The <> 0 test is needed because a missing marker gives 0, which
                     ' would always pass the <= test.
-                    If lngPageListCount <= lngFirstPageFromPosition + 100 And lngPageListCount <> 0 Then
-                        booResultStatus = True
-                        lngPageListCounter = lngPageListCount
+                    If lngSplitPosition <= lngFirstPageFromPosition + 100 And lngSplitPosition <> 0 Then
+                        booSplitNotice = True
+                        lngResumePosition = lngSplitPosition
                         lngCounter2 = lngCounter2 + 1
                     Else
                         If mstrUnit = "m" Then
@@ -374,7 +374,7 @@ Public Class TimeList
                         End If
                         ' The open price is the text between the tags. Non-numeric text throws,
                         ' and the Catch resets every list.
-                        mdecHajimeNe(lngCounter) = CDec(CStr(CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strHajimeNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strHajimeNeFromKeyword)))))
+                        mdecHajimeNe(lngCounter) = CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strHajimeNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strHajimeNeFromKeyword)))
 
                         '高値ねのFrom位置
                         lngFirstPageFromPosition = lngFirstPageToPosition
@@ -385,7 +385,7 @@ Public Class TimeList
                         lngFirstPageToPosition = InStr(lngFirstPageFromPosition, mstrBodyHTML, strTakaNeToKeyword)
 
                         '高値ねのDecimal値を設定
-                        mdecTakaNe(lngCounter) = CDec(CStr(CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strTakaNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strTakaNeFromKeyword)))))
+                        mdecTakaNe(lngCounter) = CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strTakaNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strTakaNeFromKeyword)))
 
                         '安値ねのFrom位置
                         lngFirstPageFromPosition = lngFirstPageToPosition
@@ -393,7 +393,7 @@ Public Class TimeList
                         lngFirstPageToPosition = InStr(lngFirstPageFromPosition, mstrBodyHTML, strYasuNeToKeyword)
 
                         '安値ねのDecimal値を設定
-                        mdecYasuNe(lngCounter) = CDec(CStr(CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strYasuNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strYasuNeFromKeyword)))))
+                        mdecYasuNe(lngCounter) = CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strYasuNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strYasuNeFromKeyword)))
 
                         '終値ねのFrom位置
                         lngFirstPageFromPosition = lngFirstPageToPosition
@@ -402,7 +402,7 @@ Public Class TimeList
                         lngFirstPageToPosition = InStr(lngFirstPageFromPosition, mstrBodyHTML, strOwariNeToKeyword)
 
                         '終値ねのDecimal値を設定
-                        mdecOwariNe(lngCounter) = CDec(CStr(CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strOwariNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strOwariNeFromKeyword)))))
+                        mdecOwariNe(lngCounter) = CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strOwariNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strOwariNeFromKeyword)))
 
                         '出来高数のFrom位置
                         lngFirstPageFromPosition = lngFirstPageToPosition
@@ -410,7 +410,7 @@ Public Class TimeList
                         lngFirstPageToPosition = InStr(lngFirstPageFromPosition, mstrBodyHTML, strDekidakaToKeyword)
 
                         '出来高数のDecimal値を設定
-                        mdecDekidaka(lngCounter) = CDec(CStr(CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strDekidakaFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strDekidakaFromKeyword)))))
+                        mdecDekidaka(lngCounter) = CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strDekidakaFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strDekidakaFromKeyword)))
 
                         '調整終値ねのFrom位置
                         lngFirstPageFromPosition = lngFirstPageToPosition
@@ -418,7 +418,7 @@ Public Class TimeList
                         lngFirstPageToPosition = InStr(lngFirstPageFromPosition, mstrBodyHTML, strTyoseiOwariNeToKeyword)
 
                         '調整終値ねのDecimal値を設定
-                        mdecTyoseiOwariNe(lngCounter) = CDec(CStr(CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strTyoseiOwariNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strTyoseiOwariNeFromKeyword)))))
+                        mdecTyoseiOwariNe(lngCounter) = CDec(Mid(mstrBodyHTML, lngFirstPageFromPosition + Len(strTyoseiOwariNeFromKeyword), lngFirstPageToPosition - lngFirstPageFromPosition - Len(strTyoseiOwariNeFromKeyword)))
 
                         ' lngCounter counts all stored rows, and lngCounter2 counts rows on the
                         ' current page.
@@ -429,7 +429,7 @@ Public Class TimeList
 
                 ' The date stays put after a split notice so the same date is retried. Dates with
                 ' no row, such as holidays, are passed without storing anything.
-                If booResultStatus = False Then
+                If booSplitNotice = False Then
                     If mstrUnit = "m" Then
                         datFromDate = DateAdd("m", -1, datFromDate)
                     Else
