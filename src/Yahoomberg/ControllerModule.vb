@@ -267,7 +267,7 @@ SkipLoop:
                 lngZaiko = 0
 
                 'チャートコードListBox集計
-                .arlCharFinanceCode = New ArrayList
+                .arlChartFinanceCode = New ArrayList
                 If IsNothing(typM_RegistryRead.strFinanceCode1) Then
                 Else
                     lngZaiko = typM_RegistryRead.strFinanceCode1.Count
@@ -308,11 +308,11 @@ SkipLoop:
                         typM_FinanceTimeList = M_FinanceTimeList(typM_RegistryRead.strFinanceCode1(lngI), DateAdd(DateInterval.Day _
                             , -1 * typM_RegistryRead.lngTerm, Today), Today)
                         ' On a failed fetch the slot at this index stays Nothing and no code is
-                        ' added to arlCharFinanceCode, so that list can be shorter than the
+                        ' added to arlChartFinanceCode, so that list can be shorter than the
                         ' arrays.
                         If typM_FinanceTimeList.booStatus = True Then
                             '金融Code
-                            .arlCharFinanceCode.Add(typM_RegistryRead.strFinanceCode1(lngI))
+                            .arlChartFinanceCode.Add(typM_RegistryRead.strFinanceCode1(lngI))
                             '日付
                             .arlListDate(lngI) = typM_FinanceTimeList.arlListDate
                             '高値
@@ -340,7 +340,7 @@ SkipLoop:
                             , -1 * typM_RegistryRead.lngTerm, Today), Today)
                         If typM_FinanceTimeList.booStatus = True Then
                             '金融Code
-                            .arlCharFinanceCode.Add(typM_RegistryRead.strFinanceCode2(lngK))
+                            .arlChartFinanceCode.Add(typM_RegistryRead.strFinanceCode2(lngK))
                             .arlListDate(lngI) = typM_FinanceTimeList.arlListDate
                             '高値
                             .arlTakaNe(lngI) = typM_FinanceTimeList.arlTakaNe
@@ -1129,7 +1129,7 @@ SkipLoop2:
         Dim lngTerm As Long
         Dim lngSpeed1 As Long
         Dim lngSpeed2 As Long
-        Dim arlCharFinanceCode As ArrayList
+        Dim arlChartFinanceCode As ArrayList
         Dim arlListDate() As ArrayList
         Dim arlHajimeNe() As ArrayList
         Dim arlTakaNe() As ArrayList

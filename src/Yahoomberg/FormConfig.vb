@@ -602,13 +602,8 @@ Public Class FormConfig
 	Private Sub TextBoxSearch_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSearch.Enter
 		' Runs whenever the box gets focus, so typing replaces the previous query. Len of an empty
 		' box is 0, which selects nothing.
-		Dim lngTextLength As Long
-
-		'テキストボックスの長さの取得
-		lngTextLength = Len(TextBoxSearch.Text)
-
 		'テキストボックスの全選択
-		TextBoxSearch.Select(0, lngTextLength)
+		TextBoxSearch.Select(0, Len(TextBoxSearch.Text))
 
 	End Sub
 

@@ -198,35 +198,32 @@ Partial Public Class FormScreen
     ''' Label is a reference type, so this changes the label passed in and returns that same label.
     ''' </summary>
     Private Function mFncScrollLabelSet(ByVal argLabel As Label) As Label
-        Dim FncLabel As New Label
-        FncLabel = argLabel
-
         ' If the index is past the end, the label is blanked and shown in gray, with no quote.
         If mlngScroolIndex1 >= mtypScreenDataGet.strFinanceName.Count Then
-            FncLabel.Text = ""
-            FncLabel.ForeColor = Color.Gray
-            Return FncLabel
+            argLabel.Text = ""
+            argLabel.ForeColor = Color.Gray
+            Return argLabel
         End If
 
-        FncLabel.Text = mtypScreenDataGet.strFinanceName(mlngScroolIndex1) & " " & mtypScreenDataGet.strTorihikiNe(mlngScroolIndex1)
+        argLabel.Text = mtypScreenDataGet.strFinanceName(mlngScroolIndex1) & " " & mtypScreenDataGet.strTorihikiNe(mlngScroolIndex1)
         ' "---" and "unch" both mean no change. A sign value not listed here leaves only the name
         ' and price, and the label keeps its previous color.
         Select Case mtypScreenDataGet.strZenFugou(mlngScroolIndex1)
             Case "---"
-                FncLabel.Text = FncLabel.Text & " " & "unch"
-                FncLabel.ForeColor = Color.Gray
+                argLabel.Text = argLabel.Text & " " & "unch"
+                argLabel.ForeColor = Color.Gray
             Case "+"
-                FncLabel.Text = FncLabel.Text & " ▲" & mtypScreenDataGet.strZenHiNe(mlngScroolIndex1)
-                FncLabel.ForeColor = Color.Lime
+                argLabel.Text = argLabel.Text & " ▲" & mtypScreenDataGet.strZenHiNe(mlngScroolIndex1)
+                argLabel.ForeColor = Color.Lime
             Case "-"
-                FncLabel.Text = FncLabel.Text & " ▼" & mtypScreenDataGet.strZenHiNe(mlngScroolIndex1)
-                FncLabel.ForeColor = Color.Red
+                argLabel.Text = argLabel.Text & " ▼" & mtypScreenDataGet.strZenHiNe(mlngScroolIndex1)
+                argLabel.ForeColor = Color.Red
             Case "unch"
-                FncLabel.Text = FncLabel.Text & " " & "unch"
-                FncLabel.ForeColor = Color.Gray
+                argLabel.Text = argLabel.Text & " " & "unch"
+                argLabel.ForeColor = Color.Gray
         End Select
 
-        Return FncLabel
+        Return argLabel
 
     End Function
     Private Sub TimerDataGet_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerDataGet.Tick

@@ -94,9 +94,8 @@ Module ModelModule
         mtypWindow.FormPoint.Y = mocWindow.GetValue("PointY", 0)
         mtypWindow.FormSize.Width = mocWindow.GetValue("SizeWidth", 750)
         mtypWindow.FormSize.Height = mocWindow.GetValue("SizeHeight", 500)
-        ' CBool("False") is simply False. A saved value arrives as the text "True" or "False" and
-        ' is converted back implicitly.
-        mtypWindow.AllScreen = mocWindow.GetValue("AllScreen", CBool("False"))
+        ' A saved value arrives as the text "True" or "False" and is converted back implicitly.
+        mtypWindow.AllScreen = mocWindow.GetValue("AllScreen", False)
         ' There is no failure path here, so booStatus is always True.
         mtypWindow.booStatus = True
 
@@ -127,8 +126,7 @@ Module ModelModule
 
         ' This uses the same timeout value of 3 as the other requests in this module.
         Ent.TimeOut = 3
-        ' NewsDate is already a Date, so CDate leaves it unchanged.
-        Ent.NewsGet(NewsType, NewsClass, CDate(NewsDate))
+        Ent.NewsGet(NewsType, NewsClass, NewsDate)
 
         If Ent.ResultStatus = True Then
 
@@ -342,7 +340,7 @@ Module ModelModule
 
             ReDim mstrFinanceArray1(0 To Argument.strFinanceCode1.Count - 1)
 
-            For i = 0 To CLng(Argument.strFinanceCode1.Count - 1)
+            For i = 0 To Argument.strFinanceCode1.Count - 1
                 ' Item returns Object, and it is assigned into a String array. Each element must
                 ' therefore be a string or convertible to one.
                 mstrFinanceArray1(i) = Argument.strFinanceCode1.Item(i)
@@ -366,7 +364,7 @@ Module ModelModule
 
             ReDim mstrFinanceArray2(0 To Argument.strFinanceCode2.Count - 1)
 
-            For i = 0 To CLng(Argument.strFinanceCode2.Count - 1)
+            For i = 0 To Argument.strFinanceCode2.Count - 1
                 mstrFinanceArray2(i) = Argument.strFinanceCode2.Item(i)
             Next
 
@@ -582,66 +580,66 @@ Module ModelModule
 
             ' First-run defaults for the basic fields: TorihikiNe, ZenHi, TakaNe and YasuNe are
             ' True, and the rest are False.
-            mtypRegistry.booTorihikiNe = mocRegistry.GetValue("TorihikiNe", CBool("True"))
+            mtypRegistry.booTorihikiNe = mocRegistry.GetValue("TorihikiNe", True)
 
-            mtypRegistry.booZenHi = mocRegistry.GetValue("ZenHi", CBool("True"))
-            mtypRegistry.booZenOwari = mocRegistry.GetValue("ZenOwari", CBool("False"))
-            mtypRegistry.booDekidaka = mocRegistry.GetValue("Dekidaka", CBool("False"))
-            mtypRegistry.booJikaSougaku = mocRegistry.GetValue("JikaSougaku", CBool("False"))
-            mtypRegistry.booHajimeNe = mocRegistry.GetValue("HajimeNe", CBool("False"))
-            mtypRegistry.booTakaNe = mocRegistry.GetValue("TakaNe", CBool("True"))
-            mtypRegistry.booYasuNe = mocRegistry.GetValue("YasuNe", CBool("True"))
-            mtypRegistry.booUriKehai = mocRegistry.GetValue("UriKehai", CBool("False"))
-            mtypRegistry.booKaiKehai = mocRegistry.GetValue("KaiKehai", CBool("False"))
-            mtypRegistry.booHakkzumi = mocRegistry.GetValue("Hakkzumi", CBool("False"))
-            mtypRegistry.booHaitouR = mocRegistry.GetValue("HaitouR", CBool("False"))
-            mtypRegistry.booOneKabuHaito = mocRegistry.GetValue("OneKabuHaito", CBool("False"))
-            mtypRegistry.booKabukaSyuekiR = mocRegistry.GetValue("KabukaSyuekiR", CBool("False"))
-            mtypRegistry.booOneKabuRieki = mocRegistry.GetValue("OneKabuRieki", CBool("False"))
-            mtypRegistry.booJyunSisanBaiR = mocRegistry.GetValue("JyunSisanBaiR", CBool("False"))
-            mtypRegistry.booOneKabuKabunusi = mocRegistry.GetValue("OneKabuKabunusi", CBool("False"))
-            mtypRegistry.booKabunusiSihonHiR = mocRegistry.GetValue("KabunusiSihonHiR", CBool("False"))
-            mtypRegistry.booKabunusiShihonRiekiR = mocRegistry.GetValue("KabunusiShihonRiekiR", CBool("False"))
-            mtypRegistry.booSouSisanRiekiR = mocRegistry.GetValue("SouSisanRiekiR", CBool("False"))
-            mtypRegistry.booTyouseiOneKabueki = mocRegistry.GetValue("TyouseiOneKabueki", CBool("False"))
-            mtypRegistry.booKessan = mocRegistry.GetValue("Kessan", CBool("False"))
-            mtypRegistry.booTangenKabu = mocRegistry.GetValue("TangenKabu", CBool("False"))
+            mtypRegistry.booZenHi = mocRegistry.GetValue("ZenHi", True)
+            mtypRegistry.booZenOwari = mocRegistry.GetValue("ZenOwari", False)
+            mtypRegistry.booDekidaka = mocRegistry.GetValue("Dekidaka", False)
+            mtypRegistry.booJikaSougaku = mocRegistry.GetValue("JikaSougaku", False)
+            mtypRegistry.booHajimeNe = mocRegistry.GetValue("HajimeNe", False)
+            mtypRegistry.booTakaNe = mocRegistry.GetValue("TakaNe", True)
+            mtypRegistry.booYasuNe = mocRegistry.GetValue("YasuNe", True)
+            mtypRegistry.booUriKehai = mocRegistry.GetValue("UriKehai", False)
+            mtypRegistry.booKaiKehai = mocRegistry.GetValue("KaiKehai", False)
+            mtypRegistry.booHakkzumi = mocRegistry.GetValue("Hakkzumi", False)
+            mtypRegistry.booHaitouR = mocRegistry.GetValue("HaitouR", False)
+            mtypRegistry.booOneKabuHaito = mocRegistry.GetValue("OneKabuHaito", False)
+            mtypRegistry.booKabukaSyuekiR = mocRegistry.GetValue("KabukaSyuekiR", False)
+            mtypRegistry.booOneKabuRieki = mocRegistry.GetValue("OneKabuRieki", False)
+            mtypRegistry.booJyunSisanBaiR = mocRegistry.GetValue("JyunSisanBaiR", False)
+            mtypRegistry.booOneKabuKabunusi = mocRegistry.GetValue("OneKabuKabunusi", False)
+            mtypRegistry.booKabunusiSihonHiR = mocRegistry.GetValue("KabunusiSihonHiR", False)
+            mtypRegistry.booKabunusiShihonRiekiR = mocRegistry.GetValue("KabunusiShihonRiekiR", False)
+            mtypRegistry.booSouSisanRiekiR = mocRegistry.GetValue("SouSisanRiekiR", False)
+            mtypRegistry.booTyouseiOneKabueki = mocRegistry.GetValue("TyouseiOneKabueki", False)
+            mtypRegistry.booKessan = mocRegistry.GetValue("Kessan", False)
+            mtypRegistry.booTangenKabu = mocRegistry.GetValue("TangenKabu", False)
 
 
-            mtypRegistry.booNewsPdom = mocRegistry.GetValue("NewsPdom", CBool("False"))
-            mtypRegistry.booNewsPcint = mocRegistry.GetValue("NewsPcint", CBool("False"))
+            mtypRegistry.booNewsPdom = mocRegistry.GetValue("NewsPdom", False)
+            mtypRegistry.booNewsPcint = mocRegistry.GetValue("NewsPcint", False)
             ' Among the news flags only NewsPbus and NewsTbusall default to True.
-            mtypRegistry.booNewsPbus = mocRegistry.GetValue("NewsPbus", CBool("True"))
-            mtypRegistry.booNewsPent = mocRegistry.GetValue("NewsPent", CBool("False"))
-            mtypRegistry.booNewsPspo = mocRegistry.GetValue("NewsPspo", CBool("False"))
-            mtypRegistry.booNewsPsci = mocRegistry.GetValue("NewsPsci", CBool("False"))
-            mtypRegistry.booNewsPloc = mocRegistry.GetValue("NewsPloc", CBool("False"))
+            mtypRegistry.booNewsPbus = mocRegistry.GetValue("NewsPbus", True)
+            mtypRegistry.booNewsPent = mocRegistry.GetValue("NewsPent", False)
+            mtypRegistry.booNewsPspo = mocRegistry.GetValue("NewsPspo", False)
+            mtypRegistry.booNewsPsci = mocRegistry.GetValue("NewsPsci", False)
+            mtypRegistry.booNewsPloc = mocRegistry.GetValue("NewsPloc", False)
 
 
-            mtypRegistry.booNewsTpol = mocRegistry.GetValue("NewsTpol", CBool("False"))
-            mtypRegistry.booNewsTsoci = mocRegistry.GetValue("NewsTsoci", CBool("False"))
-            mtypRegistry.booNewsTpeo = mocRegistry.GetValue("NewsTpeo", CBool("False"))
-            mtypRegistry.booNewsTint = mocRegistry.GetValue("NewsTint", CBool("False"))
-            mtypRegistry.booNewsTcn = mocRegistry.GetValue("NewsTcn", CBool("False"))
-            mtypRegistry.booNewsTkr = mocRegistry.GetValue("NewsTkr", CBool("False"))
-            mtypRegistry.booNewsTbusall = mocRegistry.GetValue("NewsTbusall", CBool("True"))
-            mtypRegistry.booNewsTbrf = mocRegistry.GetValue("NewsTbrf", CBool("False"))
-            mtypRegistry.booNewsTbiz = mocRegistry.GetValue("NewsTbiz", CBool("False"))
-            mtypRegistry.booNewsTind = mocRegistry.GetValue("NewsTind", CBool("False"))
-            mtypRegistry.booNewsTent = mocRegistry.GetValue("NewsTent", CBool("False"))
-            mtypRegistry.booNewsTspo = mocRegistry.GetValue("NewsTspo", CBool("False"))
-            mtypRegistry.booNewsTsci = mocRegistry.GetValue("NewsTsci", CBool("False"))
-            mtypRegistry.booNewsThok = mocRegistry.GetValue("NewsThok", CBool("False"))
-            mtypRegistry.booNewsTtoh = mocRegistry.GetValue("NewsTtoh", CBool("False"))
-            mtypRegistry.booNewsTkan = mocRegistry.GetValue("NewsTkan", CBool("False"))
-            mtypRegistry.booNewsTsin = mocRegistry.GetValue("NewsTsin", CBool("False"))
-            mtypRegistry.booNewsThor = mocRegistry.GetValue("NewsThor", CBool("False"))
-            mtypRegistry.booNewsTtok = mocRegistry.GetValue("NewsTtok", CBool("False"))
-            mtypRegistry.booNewsTkin = mocRegistry.GetValue("NewsTkin", CBool("False"))
-            mtypRegistry.booNewsTchu = mocRegistry.GetValue("NewsTchu", CBool("False"))
-            mtypRegistry.booNewsTsik = mocRegistry.GetValue("NewsTsik", CBool("False"))
-            mtypRegistry.booNewsTkyu = mocRegistry.GetValue("NewsTkyu", CBool("False"))
-            mtypRegistry.booNewsToki = mocRegistry.GetValue("NewsToki", CBool("False"))
+            mtypRegistry.booNewsTpol = mocRegistry.GetValue("NewsTpol", False)
+            mtypRegistry.booNewsTsoci = mocRegistry.GetValue("NewsTsoci", False)
+            mtypRegistry.booNewsTpeo = mocRegistry.GetValue("NewsTpeo", False)
+            mtypRegistry.booNewsTint = mocRegistry.GetValue("NewsTint", False)
+            mtypRegistry.booNewsTcn = mocRegistry.GetValue("NewsTcn", False)
+            mtypRegistry.booNewsTkr = mocRegistry.GetValue("NewsTkr", False)
+            mtypRegistry.booNewsTbusall = mocRegistry.GetValue("NewsTbusall", True)
+            mtypRegistry.booNewsTbrf = mocRegistry.GetValue("NewsTbrf", False)
+            mtypRegistry.booNewsTbiz = mocRegistry.GetValue("NewsTbiz", False)
+            mtypRegistry.booNewsTind = mocRegistry.GetValue("NewsTind", False)
+            mtypRegistry.booNewsTent = mocRegistry.GetValue("NewsTent", False)
+            mtypRegistry.booNewsTspo = mocRegistry.GetValue("NewsTspo", False)
+            mtypRegistry.booNewsTsci = mocRegistry.GetValue("NewsTsci", False)
+            mtypRegistry.booNewsThok = mocRegistry.GetValue("NewsThok", False)
+            mtypRegistry.booNewsTtoh = mocRegistry.GetValue("NewsTtoh", False)
+            mtypRegistry.booNewsTkan = mocRegistry.GetValue("NewsTkan", False)
+            mtypRegistry.booNewsTsin = mocRegistry.GetValue("NewsTsin", False)
+            mtypRegistry.booNewsThor = mocRegistry.GetValue("NewsThor", False)
+            mtypRegistry.booNewsTtok = mocRegistry.GetValue("NewsTtok", False)
+            mtypRegistry.booNewsTkin = mocRegistry.GetValue("NewsTkin", False)
+            mtypRegistry.booNewsTchu = mocRegistry.GetValue("NewsTchu", False)
+            mtypRegistry.booNewsTsik = mocRegistry.GetValue("NewsTsik", False)
+            mtypRegistry.booNewsTkyu = mocRegistry.GetValue("NewsTkyu", False)
+            mtypRegistry.booNewsToki = mocRegistry.GetValue("NewsToki", False)
 
             ' Defaults when nothing has been saved: Speed1 10, Speed2 5, Term 90.
             mtypRegistry.lngSpeed1 = mocRegistry.GetValue("Speed1", 10)

@@ -141,7 +141,7 @@ Public Class ProgramModuleTests
         Assert.Equal(M_FinanceTimeList("7203.t", Today.AddDays(-30), Today).arlOwariNe, typSetting.arlOwariNe(1))
         Assert.Equal(M_FinanceTimeList("6758.t", Today.AddDays(-30), Today).arlOwariNe, typSetting.arlOwariNe(2))
         Assert.Equal(typSetting.arlOwariNe(2).Count, typSetting.arlListDate(2).Count)
-        Assert.Equal(New ArrayList From {"4689.t", "7203.t", "6758.t"}, typSetting.arlCharFinanceCode)
+        Assert.Equal(New ArrayList From {"4689.t", "7203.t", "6758.t"}, typSetting.arlChartFinanceCode)
     End Sub
 
     <Fact>
