@@ -112,12 +112,12 @@ Partial Class FormScreen
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ToolStripMenuItemSetting = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItemUpdate = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.ToolStripMenuItemAll = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.ToolStripMenuItemHelp = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItemVersion = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
         Me.ToolStripMenuItemEnd = New System.Windows.Forms.ToolStripMenuItem
         Me.Panel7 = New System.Windows.Forms.Panel
         Me.CandleChart = New CandleChart.CandleChart
@@ -993,7 +993,7 @@ Partial Class FormScreen
         'TimerDetailsSet
         Me.TimerDetailsSet.Interval = 1000
         'ContextMenuStrip1
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItemSetting, Me.ToolStripMenuItemUpdate, Me.ToolStripMenuItem3, Me.ToolStripMenuItemAll, Me.ToolStripMenuItem1, Me.ToolStripMenuItemHelp, Me.ToolStripMenuItemVersion, Me.ToolStripMenuItem2, Me.ToolStripMenuItemEnd})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItemSetting, Me.ToolStripMenuItemUpdate, Me.ToolStripSeparator3, Me.ToolStripMenuItemAll, Me.ToolStripSeparator1, Me.ToolStripMenuItemHelp, Me.ToolStripMenuItemVersion, Me.ToolStripSeparator2, Me.ToolStripMenuItemEnd})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(218, 154)
         'ToolStripMenuItemSetting
@@ -1004,17 +1004,17 @@ Partial Class FormScreen
         Me.ToolStripMenuItemUpdate.Name = "ToolStripMenuItemUpdate"
         Me.ToolStripMenuItemUpdate.Size = New System.Drawing.Size(217, 22)
         Me.ToolStripMenuItemUpdate.Text = "最新の情報を取得"
-        'ToolStripMenuItem3
-        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
-        Me.ToolStripMenuItem3.Size = New System.Drawing.Size(214, 6)
+        'ToolStripSeparator3
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        Me.ToolStripSeparator3.Size = New System.Drawing.Size(214, 6)
         'ToolStripMenuItemAll
         Me.ToolStripMenuItemAll.CheckOnClick = True
         Me.ToolStripMenuItemAll.Name = "ToolStripMenuItemAll"
         Me.ToolStripMenuItemAll.Size = New System.Drawing.Size(217, 22)
         Me.ToolStripMenuItemAll.Text = "全画面表示"
-        'ToolStripMenuItem1
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(214, 6)
+        'ToolStripSeparator1
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(214, 6)
         'ToolStripMenuItemHelp
         Me.ToolStripMenuItemHelp.Name = "ToolStripMenuItemHelp"
         Me.ToolStripMenuItemHelp.Size = New System.Drawing.Size(217, 22)
@@ -1023,9 +1023,9 @@ Partial Class FormScreen
         Me.ToolStripMenuItemVersion.Name = "ToolStripMenuItemVersion"
         Me.ToolStripMenuItemVersion.Size = New System.Drawing.Size(217, 22)
         Me.ToolStripMenuItemVersion.Text = "Yahoombergのバージョン情報..."
-        'ToolStripMenuItem2
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(214, 6)
+        'ToolStripSeparator2
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(214, 6)
         'ToolStripMenuItemEnd
         Me.ToolStripMenuItemEnd.Name = "ToolStripMenuItemEnd"
         Me.ToolStripMenuItemEnd.Size = New System.Drawing.Size(217, 22)

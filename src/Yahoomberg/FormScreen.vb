@@ -53,11 +53,7 @@ Partial Public Class FormScreen
     Friend WithEvents ToolStripMenuItemSetting As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemVersion As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemHelp As System.Windows.Forms.ToolStripMenuItem
-    ''' <summary>
-    ''' Despite the menu-item style name, this one, ToolStripMenuItem2 and ToolStripMenuItem3 are
-    ''' separators, not clickable items.
-    ''' </summary>
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Panel7 As System.Windows.Forms.Panel
     ''' <summary>
     ''' A WebBrowser control must be created on an STA thread, so this form has to be built on the
@@ -70,11 +66,11 @@ Partial Public Class FormScreen
     ''' </summary>
     Friend WithEvents CandleChart As Global.CandleChart.CandleChart
     Friend WithEvents LabelNewsText As System.Windows.Forms.Label
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItemEnd As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemAll As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemUpdate As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
 
 #Region "メンバー"
     ''' <summary>  
